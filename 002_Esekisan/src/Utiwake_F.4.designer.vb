@@ -1,0 +1,49 @@
+Partial Class Utiwake_F
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Button10 As System.Windows.Forms.Button
+    Friend WithEvents ToolStripMenuItem100 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem101 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem102 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem103 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem104 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ZaiInCb12 As System.Windows.Forms.ComboBox
+    Friend WithEvents ZaiInCb13 As System.Windows.Forms.ComboBox
+    Friend WithEvents KeiInCb22 As System.Windows.Forms.ComboBox
+    Friend WithEvents KeiInCb23 As System.Windows.Forms.ComboBox
+    Friend WithEvents Button14 As System.Windows.Forms.Button
+    Friend WithEvents Button18 As System.Windows.Forms.Button
+    Friend WithEvents ToolStripButton4 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents LbTan As System.Windows.Forms.Label
+    Friend WithEvents LbKou As System.Windows.Forms.Label
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents Panel15 As System.Windows.Forms.Panel
+    Friend WithEvents CheckBox3 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox15 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox14 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents Button19 As System.Windows.Forms.Button
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CheckBox6 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBox7 As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolStripMenuItem105 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem106 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As ToolStripMenuItem
+    Friend WithEvents 単価掛率を変更ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents 数量掛率を変更ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CheckBox8 As CheckBox
+    Friend WithEvents 全角半角ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents 半角全角ToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents Button20 As Button
+    Friend WithEvents Button21 As Button
+    Friend WithEvents 選択した行の金額掛率を変更ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents 文字変換ToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents 全角半角ToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents 半角全角ToolStripMenuItem As ToolStripMenuItem
+End Class
