@@ -20,20 +20,6 @@ Module INI
 
 
     '以下　INIを書き込む内容
-    Public Declare Function WritePrivateProfileString Lib "KERNEL32.DLL" (ByVal lpAppName As String,
-                                                         ByVal lpKeyName As String,
-                                                         ByVal lpString As String,
-                                                         ByVal lpFileName As String) As Integer
-    Public Declare Auto Function GetPrivateProfileString Lib "KERNEL32.DLL" (ByVal lpAppName As String,
-                                                         ByVal lpKeyName As String,
-                                                         ByVal lpDefault As String,
-                                                         ByVal lpReturnedString As StringBuilder,
-                                                         ByVal nSize As Integer,
-                                                         ByVal lpFileName As String) As Integer
-    Public Declare Auto Function GetPrivateProfileInt Lib "KERNEL32.DLL" (ByVal lpAppName As String,
-                                                         ByVal lpKeyName As String,
-                                                         ByVal nDefault As Integer,
-                                                         ByVal lpFileName As String) As Integer
 
 
     ''' <summary>
