@@ -8,9 +8,6 @@ Module webmodule
     Public FileAuthenticationDecFileName As String
     Public DlogFile As String
 
-    Public Declare Function InternetGetConnectedState _
-            Lib "wininet.dll" (ByRef lpdwFlags As Integer, ByVal dwReserved As Integer) As Boolean
-
     Public DownLoadUrl As String = "https://vendor.example/download/data/"
     Public NetAuthenticationEncFileName As String = "GlobalSet.pey"
     Public NetAuthenticationDecFileName As String = "GlobalSet.txt"
