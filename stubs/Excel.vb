@@ -81,9 +81,9 @@ Namespace Global.Microsoft.Office.Interop.Excel
             End Get
         End Property
 
-        ' Closing drops the workbook; with SaveChanges it is first saved to its file.
+        ' Closing drops the workbook; with SaveChanges it is first saved to its own file.
         Public Sub Close(Optional ByVal SaveChanges As Object = Nothing)
-            If SaveChanges IsNot Nothing AndAlso CBool(SaveChanges) Then SaveAs(FullName)
+            If SaveChanges IsNot Nothing AndAlso CBool(SaveChanges) Then Write(FullName)
         End Sub
 
         Friend Sub SaveAs(ByVal filename As String)
@@ -93,6 +93,10 @@ Namespace Global.Microsoft.Office.Interop.Excel
                     Throw New InvalidOperationException("'" & filename & "' は保存されませんでした。")
                 End If
             End If
+            Write(filename)
+        End Sub
+
+        Private Sub Write(ByVal filename As String)
             ' Excel stores each formula's last result with it; calculate them before writing.
             Dim evaluator As IFormulaEvaluator = Book.GetCreationHelper().CreateFormulaEvaluator()
             For i As Integer = 0 To Book.NumberOfSheets - 1
