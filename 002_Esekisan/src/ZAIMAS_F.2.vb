@@ -9,8 +9,8 @@ Partial Public Class Zaimas_f
     Dim MasFileName As String
     Dim NullStr As String
     Dim MasTbl As DataTable
-    Private buview As DataView
-    Private ZaiView As DataView
+    Private buview As New DataView
+    Private ZaiView As New DataView
 
     ''' <summary>
     ''' 画面初期設定１
