@@ -298,7 +298,7 @@ Partial Public Class Main_F
                     INI.WriteINI("Main", "DefFilePath", DefFilePath)
                     ToolStripButton1.Enabled = True
                     ToolStripButton2.Enabled = True
-                    ToolStripButton2.Enabled = True
+                    ToolStripButton3.Enabled = True
 
                     ToolStripButton5.Enabled = True
                     ToolStripButton7.Enabled = True
