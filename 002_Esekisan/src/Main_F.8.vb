@@ -140,13 +140,13 @@ Partial Public Class Main_F
                                    " FROM 見積マスタ ORDER BY 見積コード"
             '材料集計表
             Dim ZaiSql As String = "SELECT ID, 見積コード, 工事項目コード, 材料番号, 分類コード, 材料名, 規格, 原価数量, 単位, 原価単価, 工量, 提出数量, 提出単価, 備考, Chk " &
-                                   " FROM (材料集計表) ORDER BY 見積コード, 工事項目コード, 分類コード, 材料番号"
+                                   " FROM 材料集計表 ORDER BY 見積コード, 工事項目コード, 分類コード, 材料番号"
             '工事項目マスタ
             Dim KoumokuSql As String = "SELECT ID, 工事項目コード, Node, 見積コード, 工事項目, 工事項目順番, 完了Chk, 数量, 単位 " &
-                                       " FROM (工事項目マスタ) ORDER BY 見積コード, 工事項目順番"
+                                       " FROM 工事項目マスタ ORDER BY 見積コード, 工事項目順番"
             '分類マスタ（設定で編集するのはAで始まる分類）
-            Dim BunSql As String = "SELECT 分類コード, 分類名 FROM(分類マスタ) WHERE (分類コード LIKE 'A%') ORDER BY 分類コード"
-            Dim BunAllSql As String = "SELECT 分類コード, 分類名 FROM(分類マスタ) ORDER BY 分類コード"
+            Dim BunSql As String = "SELECT 分類コード, 分類名 FROM 分類マスタ WHERE (分類コード LIKE 'A%') ORDER BY 分類コード"
+            Dim BunAllSql As String = "SELECT 分類コード, 分類名 FROM 分類マスタ ORDER BY 分類コード"
             '材料集計表で使っている分類
             Dim GZaiSql As String = "SELECT 分類コード FROM 材料集計表 GROUP BY 分類コード ORDER BY 分類コード"
             '計算基準　既定の行（見積コード "*********"）はファイルを作るとき最初に書かれるので
