@@ -266,10 +266,11 @@ Public Class ExcelImp_F
         Dim ZaiDadp As New OleDbDataAdapter("SELECT ID, 見積コード, 工事項目コード, 材料番号, 分類コード, 材料名, 規格, 原価数量, 単位, 原価単価, 工量, 提出数量, 提出単価, 備考, Chk " &
                                             "FROM (材料集計表) WHERE (見積コード = ?)", cn)
         ZaiDadp.SelectCommand.Parameters.AddWithValue("@見積コード", sekisan.SekisanCode)
-        KoumokuDadp.Fill(Dset, "KoumokuTbl")
-        ZaiDadp.Fill(Dset, "ImpZaiTbl")
-        Dim KTbl As DataTable = Dset.Tables("KoumokuTbl")
-        Dim ZTbl As DataTable = Dset.Tables("ImpZaiTbl")
+        Dim WDset As New DataSet
+        KoumokuDadp.Fill(WDset, "KoumokuTbl")
+        ZaiDadp.Fill(WDset, "ZaiTbl")
+        Dim KTbl As DataTable = WDset.Tables("KoumokuTbl")
+        Dim ZTbl As DataTable = WDset.Tables("ZaiTbl")
 
         Dim Code As Integer = 0
         Dim Jun As Integer = 0
@@ -336,10 +337,10 @@ Public Class ExcelImp_F
 
         Dim Cb As New OleDbCommandBuilder
         Cb.DataAdapter = KoumokuDadp
-        KoumokuDadp.Update(Dset, "KoumokuTbl")
+        KoumokuDadp.Update(WDset, "KoumokuTbl")
         Dim Cb2 As New OleDbCommandBuilder
         Cb2.DataAdapter = ZaiDadp
-        ZaiDadp.Update(Dset, "ImpZaiTbl")
+        ZaiDadp.Update(WDset, "ZaiTbl")
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
