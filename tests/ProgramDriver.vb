@@ -1,0 +1,132 @@
+Imports System.IO
+Imports System.Reflection
+Imports Esekisan
+
+''' <summary>
+''' Runs the program in the test process as it runs for a user: the forms' default instances on
+''' one UI thread, the program's folder holding Esekisan.ini and the shipped estimate file. While a
+''' step runs, a timer answers the dialogs and message boxes the program shows.
+''' </summary>
+Public Module ProgramDriver
+
+    Private ReadOnly Handlers As New List(Of Tuple(Of Type, Action(Of Form)))
+    Private ReadOnly Answers As New Queue(Of DialogResult)
+    Private ReadOnly Seen As New HashSet(Of Form)
+    Private WithEvents Ticker As Timer
+    Private HandlerFailure As Exception
+
+    ''' <summary>The texts of the message boxes shown since the last Reset.</summary>
+    Public ReadOnly Messages As New List(Of String)
+
+    Public ReadOnly Property ProgramDir As String
+        Get
+            Return My.Application.Info.DirectoryPath
+        End Get
+    End Property
+
+    Public ReadOnly Property IniPath As String
+        Get
+            Return Path.Combine(ProgramDir, "Esekisan.ini")
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' A clean program folder: no settings file but the given INI text (no update check at the
+    ''' start unless the text asks for it), and no handlers or answers left from another test.
+    ''' </summary>
+    Public Sub Reset(Optional ByVal iniText As String = "")
+        Handlers.Clear()
+        Answers.Clear()
+        Messages.Clear()
+        HandlerFailure = Nothing
+        If Not iniText.Contains("VerChk") Then iniText = "[Setting_F]" & vbLf & "VerChk=False" & vbLf & iniText
+        System.IO.File.WriteAllText(IniPath, iniText, System.Text.Encoding.GetEncoding("shift_jis"))
+        If Ticker Is Nothing Then
+            Ticker = New Timer With {.Interval = 50}
+            Ticker.Start()
+        End If
+    End Sub
+
+    ''' <summary>A new estimate file made from the one the program ships.</summary>
+    Public Function NewEstimateFile(ByVal name As String) As String
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "esekisan-tests")
+        Directory.CreateDirectory(dir)
+        Dim target As String = Path.Combine(dir, name & ".sdfc")
+        System.IO.File.Copy(Path.Combine(ProgramDir, "123.sdfc"), target, True)
+        Return target
+    End Function
+
+    ''' <summary>Runs the action on the next form of type T that the program shows.</summary>
+    Public Sub OnForm(Of T As Form)(ByVal action As Action(Of T))
+        Handlers.Add(Tuple.Create(GetType(T), CType(Sub(f As Form) action(CType(f, T)), Action(Of Form))))
+    End Sub
+
+    ''' <summary>The answer to the next message box (by default the first button: OK or Yes).</summary>
+    Public Sub Answer(ByVal result As DialogResult)
+        Answers.Enqueue(result)
+    End Sub
+
+    ''' <summary>Pumps messages until the condition holds; fails the test after the time runs out.</summary>
+    Public Sub WaitFor(ByVal condition As Func(Of Boolean), Optional ByVal seconds As Double = 20, Optional ByVal what As String = "the condition")
+        Dim ok As Boolean = PumpUntil(condition, seconds)
+        If HandlerFailure IsNot Nothing Then Throw New Exception("A dialog step failed: " & HandlerFailure.Message, HandlerFailure)
+        If Not ok Then Throw New TimeoutException("Timed out waiting for " & what & ". Messages: " & String.Join(" | ", Messages))
+    End Sub
+
+    ''' <summary>Pumps messages for a while, so timers and shown dialogs run.</summary>
+    Public Sub Pump(Optional ByVal seconds As Double = 0.3)
+        PumpUntil(Function() False, seconds)
+        If HandlerFailure IsNot Nothing Then Throw New Exception("A dialog step failed: " & HandlerFailure.Message, HandlerFailure)
+    End Sub
+
+    Private Sub Ticker_Tick(sender As Object, e As EventArgs) Handles Ticker.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not f.Visible OrElse Seen.Contains(f) Then Continue For
+            If f.GetType().Name = "MessageBoxForm" Then
+                Seen.Add(f)
+                Dim text As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                Messages.Add(CStr(text.GetValue(f)))
+                Dim buttons As Button() = CType(f.GetType().GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button())
+                Dim wanted As DialogResult = If(Answers.Count > 0, Answers.Dequeue(), buttons.First(Function(b) b IsNot Nothing).DialogResult)
+                Dim button As Button = buttons.FirstOrDefault(Function(b) b IsNot Nothing AndAlso b.DialogResult = wanted)
+                If button Is Nothing Then button = buttons.First(Function(b) b IsNot Nothing)
+                button.PerformClick()
+                Continue For
+            End If
+            Dim handler = Handlers.FirstOrDefault(Function(h) h.Item1 Is f.GetType())
+            If handler IsNot Nothing Then
+                Seen.Add(f)
+                Handlers.Remove(handler)
+                Try
+                    handler.Item2.Invoke(f)
+                Catch ex As Exception
+                    HandlerFailure = ex
+                    f.Close()
+                End Try
+            End If
+        Next
+        Seen.RemoveWhere(Function(f) f.IsDisposed OrElse Not f.Visible)
+    End Sub
+
+    ''' <summary>Finds a control by name, also one the form keeps Protected or Private.</summary>
+    Public Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
+        Return CType(parent.Controls.Find(name, True).Single(), T)
+    End Function
+
+    ''' <summary>Reads a private field of a form, such as its data tables.</summary>
+    Public Function Field(Of T)(ByVal owner As Object, ByVal name As String) As T
+        Return CType(owner.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).GetValue(owner), T)
+    End Function
+
+    ''' <summary>Runs an SQL query on an estimate file and returns its rows.</summary>
+    Public Function Query(ByVal estimateFile As String, ByVal sql As String) As DataTable
+        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & estimateFile)
+            Dim table As New DataTable
+            Using da As New Mono.Data.Sqlite.SqliteDataAdapter(sql, cn)
+                da.Fill(table)
+            End Using
+            Return table
+        End Using
+    End Function
+
+End Module
