@@ -49,7 +49,7 @@ Public Module ProgramDriver
 
     ''' <summary>A new estimate file made from the one the program ships.</summary>
     Public Function NewEstimateFile(ByVal name As String) As String
-        Dim dir As String = Path.Combine(Path.GetTempPath(), "esekisan-tests")
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "esekisan-tests-" & Process.GetCurrentProcess().Id)
         Directory.CreateDirectory(dir)
         Dim target As String = Path.Combine(dir, name & ".sdfc")
         System.IO.File.Copy(Path.Combine(ProgramDir, "123.sdfc"), target, True)
