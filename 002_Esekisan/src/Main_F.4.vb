@@ -337,6 +337,14 @@ Partial Public Class Main_F
         ExcelImp_F.StartPosition = FormStartPosition.CenterParent
         ExcelImp_F.ShowDialog()
         ExcelImp_F.Dispose()
+        ' After an import the lines and work items are read again, so the list's totals include them.
+        If sekisan.ExcelImpLocFlg Then
+            ZaiTbl.Clear()
+            KoumokuTbl.Clear()
+            ZaiDadp.Fill(Dset, "ZaiTbl")
+            KoumokuDadp.Fill(Dset, "KoumokuTbl")
+            PutKin()
+        End If
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
