@@ -15,6 +15,8 @@ Public Class ExcelExp_F
     Private GenAlltotal As Integer
     Private Zaidv As New DataView
     Private RowCnt As Integer = 20
+    ' ExcelDataExp sets it when the workbook could not be filled; Button5_Click then writes nothing.
+    Private ExpErrFlg As Boolean
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
 
@@ -127,6 +129,7 @@ Public Class ExcelExp_F
         Me.Lb1.Update()
         Threading.Thread.Sleep(Istuiblotime)
         Me.Pb1.Value = 5
+        ExpErrFlg = False
 
         ' From here on, any error jumps to L1, which reports it and resumes at L0, so the workbook
         ' is still closed and Excel quit. The INI settings near the end are not saved on that
@@ -460,6 +463,7 @@ L0:
         Exit Sub
 
 L1:
+        ExpErrFlg = True
         MsgBox("予期せぬエラーが発生しました" + vbCrLf +
                "処理を中止します" + vbCrLf + Err.Description)
         Me.Lb1.Text = ""
@@ -542,7 +546,7 @@ L1:
                 ' The default name is today's date as yyMMdd, an underscore and the project name.
                 .FileName = Today.ToString("yyMMdd") + "_" + sekisan.SekisanName
                 .OverwritePrompt = True
-                .Filter = "Excelファイル(*.xls)|*.xls"
+                .Filter = "Excelファイル(*" & File.MyPathfromExt(Tmpath) & ")|*" & File.MyPathfromExt(Tmpath)
 
                 .InitialDirectory = p2
                 If .ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -555,6 +559,7 @@ L1:
 
                         UtiwakePrint()
                         ExcelDataExp(Me.TempExcelExpfile)
+                        If ExpErrFlg Then Me.Lb1.Text = "" : Exit Sub
                         ' Overwrites the chosen file; SaveFileDialog has already asked about
                         ' overwriting.
                         System.IO.File.Copy(TempExcelExpfile, .FileName, True)
@@ -754,20 +759,19 @@ L1:
             Yotal = 0
             Me.GenAlltotal = 0
             Sntotal = 0
-            ' Each leaf sums quantity times unit price straight from the material rows, not from
-            ' the 合計 columns set by Kake above. Yotal and Sntotal are Integer, so each addition is
-            ' converted to Integer, and a sum past Integer.MaxValue throws into the Catch below.
+            ' Each leaf sums the 合計 columns set by Kake above, as the 合計 rows and the breakdown
+            ' do. A sum past Integer.MaxValue throws into the Catch below.
             For Each WkRow2 In Me.ExpSetkoumokuTbl.Rows
                 For Each ZaiRow In sekisan.ExpZaitbl.Rows
                     If WkRow2.Item("工事項目コード") = ZaiRow("工事項目コード") Then
 
                         '提出金額
                         If IsDBNull(ZaiRow("提出数量")) = False And IsDBNull(ZaiRow("提出単価")) = False Then
-                            Yotal = Yotal + (ZaiRow("提出数量") * ZaiRow("提出単価"))
+                            Yotal = Yotal + ZaiRow("提出合計")
                         End If
                         '原価金額
                         If IsDBNull(ZaiRow("原価数量")) = False And IsDBNull(ZaiRow("原価単価")) = False Then
-                            Sntotal = Sntotal + (ZaiRow("原価数量") * ZaiRow("原価単価"))
+                            Sntotal = Sntotal + ZaiRow("原価合計")
                         End If
                     End If
 
