@@ -537,10 +537,10 @@ Public Class Setting_F
     End Sub
 
     ''' <summary>
-    ''' Whichever box raises this, only CheckBox4's state is written, to VerChk. CheckBox7 and
-    ''' CheckBox9 are saved only when the form closes.
+    ''' CheckBox4's state is written to VerChk at once. CheckBox7 and CheckBox9 are saved only when
+    ''' the form closes.
     ''' </summary>
-    Private Sub CheckBox4_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox4.CheckedChanged, CheckBox7.CheckedChanged, CheckBox9.CheckedChanged
+    Private Sub CheckBox4_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox4.CheckedChanged
         WriteINI("Setting_F", "VerChk", CheckBox4.Checked)
         Console.WriteLine("イベント発生" & CheckBox4.Checked)
     End Sub
