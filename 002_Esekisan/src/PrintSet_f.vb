@@ -143,6 +143,10 @@ Public Class PrintSet_f
 
     Private Sub PrintSet_f_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
+            ' Monoは枠付きで大きさが自動のラベルの文字をTextRendererでは描かないので、見本のラベルはGDI+で描く
+            For Each Lb As Label In Panel1.Controls.OfType(Of Label).Concat(TabPage2.Controls.OfType(Of Label))
+                Lb.UseCompatibleTextRendering = True
+            Next
             ' ReadFont runs before the switch to the company file, so TiTol and SubTiTol are read
             ' from the file that is current when the form opens.
             Me.ReadFont()
