@@ -38,7 +38,8 @@ Public Class FilePath
 
         If PathExist(str) Then
             If ListBox1.SelectedIndex >= 0 Then
-                System.Diagnostics.Process.Start(str)
+                ' Mono 6.8はフォルダをシェルで開けない(Win32Exception)ので、Linuxではxdg-openに開かせる
+                If Environment.OSVersion.Platform = PlatformID.Unix Then System.Diagnostics.Process.Start("xdg-open", """" & str & """") Else System.Diagnostics.Process.Start(str)
                 ' The form closes only after the folder has been opened.
                 If CheckBox1.Checked Then
                     Me.Close()
