@@ -189,6 +189,8 @@ Public Class Printprev
                     Else
                         PrintPreviewControl1.Document.DocumentName = "「見積書_" + sekisan.SekisanCode + "」" + sekisan.SekisanName
                     End If
+                    ' Monoのプレビューは文書の印刷先をプレビューにしたままにするので、紙に出す間だけ通常の印刷先にする
+                    PrintPreviewControl1.Document.PrintController = New PrintControllerWithStatusDialog(New StandardPrintController)
                     PrintPreviewControl1.Document.Print()
                     ' The range is reset after Print, and again in the catch block, so a failed or
                     ' later print starts from all pages instead of a stale range.
@@ -201,6 +203,8 @@ Public Class Printprev
             StartPage = 0
             EndPage = 0
             PrintDialog1.Dispose()
+        Finally
+            PrintPreviewControl1.Document = PrintPreviewControl1.Document     'プレビューの印刷先に戻す
         End Try
 
     End Sub
@@ -227,10 +231,14 @@ Public Class Printprev
             Else
                 sekisan.PicPrintFlg = False
             End If
+            ' Monoのプレビューは文書の印刷先をプレビューにしたままにするので、紙に出す間だけ通常の印刷先にする
+            PrintPreviewControl1.Document.PrintController = New PrintControllerWithStatusDialog(New StandardPrintController)
             PrintPreviewControl1.Document.Print()
         Catch ex As Exception
             MsgBox("処理が中断されました", MsgBoxStyle.Information, )
             PrintDialog1.Dispose()
+        Finally
+            PrintPreviewControl1.Document = PrintPreviewControl1.Document     'プレビューの印刷先に戻す
         End Try
     End Sub
 
@@ -253,6 +261,8 @@ Public Class Printprev
             Else
                 sekisan.PicPrintFlg = False
             End If
+            ' Monoのプレビューは文書の印刷先をプレビューにしたままにするので、紙に出す間だけ通常の印刷先にする
+            PrintPreviewControl1.Document.PrintController = New PrintControllerWithStatusDialog(New StandardPrintController)
             PrintPreviewControl1.Document.Print()
             StartPage = 0
             EndPage = 0
@@ -261,6 +271,8 @@ Public Class Printprev
             StartPage = 0
             EndPage = 0
             PrintDialog1.Dispose()
+        Finally
+            PrintPreviewControl1.Document = PrintPreviewControl1.Document     'プレビューの印刷先に戻す
         End Try
     End Sub
 
