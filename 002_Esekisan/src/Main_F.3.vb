@@ -356,7 +356,13 @@ Partial Public Class Main_F
         End If
 
         F_print.StartPosition = FormStartPosition.CenterParent  '親フォームの真ん中
+        Dim RCO As Integer = BSource.Position
         F_print.ShowDialog()
+        ' F_printが見積マスタに書いた印刷月日を一覧に出す(読み直しても同じ見積を選んだままにする)
+        KenTbl.Clear()
+        KenDAdp.Fill(Dset, "KenTbl")
+        BSource.Position = RCO
+        SetCode()
 
         Me.Show()
         F_print.Dispose()
