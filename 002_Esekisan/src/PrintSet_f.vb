@@ -678,15 +678,15 @@ Public Class PrintSet_f
                 Dim mypic As String
                 If Me.PicFileName <> "" Then
                     ' The copy keeps the part of the name that File.MyPathfromFile returns, placed
-                    ' in the application folder and compared in lower case.
-                    mypic = (My.Application.Info.DirectoryPath & "\" & File.MyPathfromFile(Me.PicFileName)).ToLower
+                    ' in the application folder (with the system's separator and the name's own case:
+                    ' Image.Save is native, so on Linux a "\" would become part of the file name).
+                    mypic = System.IO.Path.Combine(My.Application.Info.DirectoryPath, File.MyPathfromFile(Me.PicFileName))
                 Else
                     mypic = ""
                 End If
-                Dim FileSet As String = INI.ReadINI("PrintSetting", "PicFileName", "").ToLower
-                ' The copy happens only when the target differs from the recorded path, compared
-                ' in lower case. Re-saving a picture that was loaded from the recorded copy is
-                ' skipped.
+                Dim FileSet As String = INI.ReadINI("PrintSetting", "PicFileName", "")
+                ' The copy happens only when the target differs from the recorded path. Re-saving a
+                ' picture that was loaded from the recorded copy is skipped.
                 If Not (FileSet = mypic) Then
                     ' The image is saved into the application folder before Dispose.
                     ' Image.FromFile holds the source file open until the image is disposed.
@@ -804,13 +804,13 @@ Public Class PrintSet_f
 
 
     Public Sub Picsizeset()
-        ' AutoSize first gives the image's natural size, kept in PicWidth and PicHeight.
-        ' StretchImage then lets the box be scaled from it.
+        ' The image's natural size is kept in PicWidth and PicHeight, read from the image itself
+        ' (Mono sizes an AutoSize box only later). StretchImage then lets the box be scaled from it.
         PictureBox1.SizeMode = PictureBoxSizeMode.AutoSize
         PictureBox1.Top = 10
         PictureBox1.Left = 10
-        PicWidth = Me.PictureBox1.Width
-        PicHeight = Me.PictureBox1.Height
+        PicWidth = Me.PictureBox1.Image.Width
+        PicHeight = Me.PictureBox1.Image.Height
         PictureBox1.SizeMode = PictureBoxSizeMode.StretchImage
         PictureBox1.Width = PicWidth
         PictureBox1.Height = PicHeight
