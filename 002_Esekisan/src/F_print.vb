@@ -493,7 +493,23 @@ Public Class MitumoriPrint
         ' PicPrintFlgなら画像はプレビューにだけ出し、紙には印刷しない
         Dim PicFlg As Boolean = Doc.PrintController.IsPreview OrElse Not sekisan.PicPrintFlg
         ' PrintPageの座標は1/100インチ
-        DrawPage(e.Graphics, NowPage, 100 / 25.4F, e.PageBounds.Width * 0.254F, e.PageBounds.Height * 0.254F, PicFlg)
+        Dim PageW As Single = e.PageBounds.Width * 0.254F
+        Dim PageH As Single = e.PageBounds.Height * 0.254F
+        If Doc.PrintController.IsPreview OrElse Environment.OSVersion.Platform <> PlatformID.Unix Then
+            DrawPage(e.Graphics, NowPage, 100 / 25.4F, PageW, PageH, PicFlg)
+        Else
+            ' Monoの紙への印刷(PostScript)は枠に収める文字を描かず、位置で書く文字もずれるので、
+            ' ページを1mm 8点(203.2dpi)の画像に描いてから送る。画像の文字は96dpiの大きさになるので、
+            ' 96dpiの単位(1mm 96/25.4)で描いて8点/mmに拡大する
+            Using Bmp As New Bitmap(CInt(PageW * 8), CInt(PageH * 8))
+                Using g As Graphics = Graphics.FromImage(Bmp)
+                    g.Clear(Color.White)
+                    g.ScaleTransform(8 * 25.4F / 96, 8 * 25.4F / 96)
+                    DrawPage(g, NowPage, 96 / 25.4F, PageW, PageH, PicFlg)
+                End Using
+                e.Graphics.DrawImage(Bmp, 0, 0, e.PageBounds.Width, e.PageBounds.Height)
+            End Using
+        End If
         NowPage += 1
         e.HasMorePages = NowPage <= LastPage
     End Sub
