@@ -533,7 +533,8 @@ Public Class Setting_F
     End Sub
 
     Private Sub Button13_Click(sender As Object, e As EventArgs) Handles Button13.Click
-        Process.Start("notepad.exe", My.Application.Log.DefaultFileLogWriter.FullLogFileName)
+        ' Linuxにはメモ帳が無い(Monoは例外を出す)ので、ログはxdg-openに開かせる
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & My.Application.Log.DefaultFileLogWriter.FullLogFileName & """") Else Process.Start("notepad.exe", My.Application.Log.DefaultFileLogWriter.FullLogFileName)
     End Sub
 
     ''' <summary>
