@@ -399,9 +399,10 @@ Partial Public Class Main_F
                 RowIndx = dgv.Index  'データグリッドの選択行
             Next
 
-            ' AddNew makes the new row Current, so the text boxes bound above edit this row. The
-            ' date and the completion flag are prefilled before the dialog opens.
-            BSource.AddNew()
+            ' The new row is made Current (Mono's AddNew leaves Position on the old row), so the
+            ' text boxes bound above edit this row. The date and the completion flag are prefilled
+            ' before the dialog opens.
+            BSource.Position = BSource.IndexOf(BSource.AddNew())
             Drv = BSource.Current
             Drv("月日") = Today
             Drv("完了Chk1") = False
@@ -415,6 +416,9 @@ Partial Public Class Main_F
                 ' (True if unset) and is written before EndEdit commits the row.
                 Drv("ZeiFlg") = INI.ReadINI("NewKenmei", "DefZeiFlg", True)
                 BSource.EndEdit()
+                ' Mono's DataView reports the committed row as added a second time, and the grid
+                ' would show an empty extra row for it; the reset redraws the list as it is.
+                BSource.ResetBindings(False)
 
 
                 ' Row 0 of the calculation-rate table is the template for every new estimate, so
