@@ -358,29 +358,33 @@ Partial Public Class Main_F
                 ZaiTbl.Clear()
                 ZaiDadp.Fill(Dset, "ZaiTbl")
 
-                ' Criteria values are taken from the first row of KeiKijyunTbl, not from a row
-                ' filtered on SekisanCode. An empty table throws here.
+                ' Criteria values are taken from the copied estimate's own row, or from the first
+                ' row of KeiKijyunTbl when it has none. An empty table throws here.
                 With KeiKijyunTbl
+                    Dim KijyunRow As DataRow = .Rows(0)
+                    For Each kRow As DataRow In .Rows
+                        If kRow("見積コード").ToString = SekisanCode Then KijyunRow = kRow
+                    Next
 
                     Console.WriteLine(rtn)
                     NewKenRow = .NewRow
                     NewKenRow.Item("見積コード") = rtn
-                    NewKenRow.Item("原価労務単価") = .Rows(0).Item("原価労務単価")
-                    NewKenRow.Item("提出労務単価") = .Rows(0).Item("提出労務単価")
-                    NewKenRow.Item("数量掛率") = .Rows(0).Item("数量掛率")
-                    NewKenRow.Item("単価掛率") = .Rows(0).Item("単価掛率")
-                    NewKenRow.Item("雑材消耗基準") = .Rows(0).Item("雑材消耗基準")
-                    NewKenRow.Item("交通運搬費掛率") = .Rows(0).Item("交通運搬費掛率")
-                    NewKenRow.Item("諸経費") = .Rows(0).Item("諸経費")
-                    NewKenRow.Item("諸経費掛率") = .Rows(0).Item("諸経費掛率")
-                    NewKenRow.Item("消費税") = .Rows(0).Item("消費税")
-                    NewKenRow.Item("消費税掛率") = .Rows(0).Item("消費税掛率")
-                    NewKenRow.Item("掛率名1") = .Rows(0).Item("掛率名1")
-                    NewKenRow.Item("掛率名2") = .Rows(0).Item("掛率名2")
-                    NewKenRow.Item("掛率名3") = .Rows(0).Item("掛率名3")
-                    NewKenRow.Item("掛率1CHK") = .Rows(0).Item("掛率1CHK")
-                    NewKenRow.Item("掛率2CHK") = .Rows(0).Item("掛率2CHK")
-                    NewKenRow.Item("掛率3CHK") = .Rows(0).Item("掛率3CHK")
+                    NewKenRow.Item("原価労務単価") = KijyunRow.Item("原価労務単価")
+                    NewKenRow.Item("提出労務単価") = KijyunRow.Item("提出労務単価")
+                    NewKenRow.Item("数量掛率") = KijyunRow.Item("数量掛率")
+                    NewKenRow.Item("単価掛率") = KijyunRow.Item("単価掛率")
+                    NewKenRow.Item("雑材消耗基準") = KijyunRow.Item("雑材消耗基準")
+                    NewKenRow.Item("交通運搬費掛率") = KijyunRow.Item("交通運搬費掛率")
+                    NewKenRow.Item("諸経費") = KijyunRow.Item("諸経費")
+                    NewKenRow.Item("諸経費掛率") = KijyunRow.Item("諸経費掛率")
+                    NewKenRow.Item("消費税") = KijyunRow.Item("消費税")
+                    NewKenRow.Item("消費税掛率") = KijyunRow.Item("消費税掛率")
+                    NewKenRow.Item("掛率名1") = KijyunRow.Item("掛率名1")
+                    NewKenRow.Item("掛率名2") = KijyunRow.Item("掛率名2")
+                    NewKenRow.Item("掛率名3") = KijyunRow.Item("掛率名3")
+                    NewKenRow.Item("掛率1CHK") = KijyunRow.Item("掛率1CHK")
+                    NewKenRow.Item("掛率2CHK") = KijyunRow.Item("掛率2CHK")
+                    NewKenRow.Item("掛率3CHK") = KijyunRow.Item("掛率3CHK")
                     .Rows.Add(NewKenRow)
                 End With
 
