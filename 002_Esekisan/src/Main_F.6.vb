@@ -42,8 +42,11 @@ Partial Public Class Main_F
                 ' asked before overwriting.
                 If FileExist(NewFilePath) = True Then System.IO.File.Delete(NewFilePath)
 
+                ' A failed FileNew has reported its error. When Dbcreate fails it points NewFilePath
+                ' back at the open file, so only the chosen file is removed, and nothing is exported.
                 If FileNew() = False Then
-                    If FileExist(NewFilePath) = True Then System.IO.File.Delete(NewFilePath)
+                    If FileExist(SaveFileDialog1.FileName) = True Then System.IO.File.Delete(SaveFileDialog1.FileName)
+                    Exit Sub
                 End If
 
                 ExpFile(NewFilePath)
