@@ -33,10 +33,21 @@ Namespace Global.System.Data.OleDb
                            ' four-byte Singles and dates do.
                            Using cb As New SqliteCommandBuilder(da)
                                cb.ConflictOption = ConflictOption.OverwriteChanges
+                               AddHandler da.RowUpdating, AddressOf CoerceBooleans
                                Return da.Update(dataSet, srcTable)
                            End Using
                        End Function)
         End Function
+
+        ' As an OleDb parameter does, a Yes/No parameter takes a String value such as "False" as
+        ' a Boolean (SQLite's binder would read it as a number and fail). Runs after the builder has
+        ' made the command and filled its parameters from the row.
+        Private Shared Sub CoerceBooleans(sender As Object, e As Common.RowUpdatingEventArgs)
+            If e.Command Is Nothing Then Return
+            For Each p As SqliteParameter In e.Command.Parameters
+                If p.DbType = DbType.Boolean AndAlso TypeOf p.Value Is String Then p.Value = CBool(p.Value)
+            Next
+        End Sub
 
         Private Function Run(work As Func(Of SqliteDataAdapter, Integer)) As Integer
             Dim conn As OleDbConnection = SelectCommand.Connection
