@@ -1377,7 +1377,6 @@ Module File
                     .Columns.Append("ID", ADOX.DataTypeEnum.adVarWChar)
                 End With
                 cat.Tables(tbl.Name).Keys.Append(key, ADOX.KeyTypeEnum.adKeyPrimary)
-                cat.Tables.Delete("Tmp")
 
             End If
 
@@ -1489,6 +1488,8 @@ Module File
             If ver = "1.8" Or ver = "1.9" Then
                 Cb.DataAdapter = da_Koumoku
                 da_Koumoku.Update(ds, "Koumokutbl")
+                ' The old work items are copied into the rebuilt table above, so Tmp goes only now.
+                cat.Tables.Delete("Tmp")
             End If
             Cb.DataAdapter = da_Keihi
             da_Keihi.Update(ds, "keihitbl")
