@@ -48,12 +48,12 @@ Partial Public Class Main_F
 
                         If workrow("完了Chk") = False Then
 
-                            ' An item counts as a parent when another row's Node equals a
-                            ' backslash plus its code. For example, item "A01" is a parent if some
-                            ' row has Node "\A01". Only unfinished items with no such child turn
-                            ' the row pink.
+                            ' An item counts as a parent when another row of the same estimate has
+                            ' a Node equal to a backslash plus its code. For example, item "A01" is
+                            ' a parent if some row has Node "\A01". Only unfinished items with no
+                            ' such child turn the row pink.
                             For Each dpr In RBDTable.Rows
-                                If "\" & workrow("工事項目コード").ToString = dpr("Node").ToString Then
+                                If "\" & workrow("工事項目コード").ToString = dpr("Node").ToString AndAlso dpr("見積コード") = workrow("見積コード") Then
                                     fg = True
                                 End If
 

@@ -115,8 +115,8 @@ Partial Public Class Main_F
     End Sub
 
     ''' <summary>
-    ''' 読み込んだ一覧に保存してある並び順と完了のみ表示をかける（DgSort が合計も出す）。
-    ''' 並べ替えで先頭になった行を選択中にし、並べ替えで戻る行の色はそのあとで付ける。
+    ''' 読み込んだ一覧に保存してある並び順と完了のみ表示をかける（DgSort が PutKin で合計と
+    ''' 未完了の印も出す）。並べ替えで先頭になった行を選択中にする。
     ''' </summary>
     Private Sub SelSort()
         DgSort()
@@ -124,7 +124,6 @@ Partial Public Class Main_F
         If BSource.Count <> 0 Then
             SetCode()
         End If
-        MainfCmpChk()
     End Sub
 
     ''' <summary>
@@ -212,7 +211,7 @@ Partial Public Class Main_F
 
     ''' <summary>
     ''' 各見積の原価合計・提出合計を材料集計表から集計し直す。行ごとに 数量×単価（単価は整数に丸める）
-    ''' を1円単位に丸めて足すのは内訳書（ZaiSumCalc, KeiSumCalc）と同じ。件数も表示する。
+    ''' を1円単位に丸めて足すのは内訳書（ZaiSumCalc, KeiSumCalc）と同じ。件数と未完了の印も出す。
     ''' </summary>
     Public Sub PutKin()
         Try
@@ -236,6 +235,8 @@ Partial Public Class Main_F
                 End If
             Next
             DataGridView1.Invalidate()
+            ' 一覧を並べ替えたり読み直したりすると行の色も消えるので、未完了の印も付け直す
+            If DataGridView1.RowCount <> 0 Then MainfCmpChk()
 
             If KenTbl.Rows.Count = 0 Then
                 ToolStripStatusLabel1.Text = "  件数はありません  "
