@@ -200,7 +200,7 @@ Public Class Setting_F
         TextBox12.Text = Dg1("分類名", Kyoten).Value
         ' Update and delete are enabled only for rows whose Flg is True. Button2 paints the Msg of
         ' the other rows red.
-        If Dg1("flg", Kyoten).Value Then
+        If Dg1("Flg", Kyoten).Value Then
             Button3.Enabled = True
             Button5.Enabled = True
         Else
