@@ -8,7 +8,7 @@ Module webmodule
     Public FileAuthenticationDecFileName As String
     Public DlogFile As String
 
-    Public DownLoadUrl As String = "https://vendor.example/download/data/"
+    Public DownLoadUrl As String = INI.ReadINI("Main", "DownLoadUrl", "https://vendor.example/download/data/")   'INI [Main] DownLoadUrl で配布サーバーを差し替えられる
     Public NetAuthenticationEncFileName As String = "GlobalSet.pey"
     Public NetAuthenticationDecFileName As String = "GlobalSet.txt"
     Public VerAfileName As String = "NewEsekisanVer.pex"
