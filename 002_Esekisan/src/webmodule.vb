@@ -346,7 +346,6 @@ Module webmodule
             IO.File.Delete(VerLocalPath & FileAuthenticationDecFileName)
             My.Application.Log.WriteEntry(DateTime.Now.ToString & " : FileAuthentication End")
             INI.WriteINI("Authentication", "PezFilePath", File.MyPathfromPath(DlogFile))
-            LoadPez = True
         Catch ex As Exception
             ErrMsg(ex.Message, ex.StackTrace, ex.TargetSite.ToString)
             LoadPez = False
