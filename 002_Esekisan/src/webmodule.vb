@@ -413,7 +413,7 @@ Module webmodule
                         If MessageBox.Show("ダウンロードするファイルはすでにあります" & vbCrLf & GetFileName & vbCrLf &
                              "ダウンロードするとファイルは上書きされます " & vbCrLf & "ダウンロードしますか？", "確認", MessageBoxButtons.YesNo) = DialogResult.No Then Exit Sub
                     End If
-                    My.Computer.Network.DownloadFile(DownLoadUrl & GetFileName, SekisanDownLoadPath & GetFileName, "", "", True, 60000, True, FileIO.UICancelOption.DoNothing)
+                    My.Computer.Network.DownloadFile(DownLoadUrl & GetFileName, SekisanDownLoadPath & GetFileName, "", "", False, 60000, True, FileIO.UICancelOption.DoNothing) 'Monoでは進行状況の画面(showUI)を出すと例外になる
                     MessageBox.Show("ダウンロードしました" & vbCrLf & GetFileName & vbCrLf & "セットアップは見積書作成を閉じてから実行してください")
                     System.Diagnostics.Process.Start(SekisanDownLoadPath)
                 End If
