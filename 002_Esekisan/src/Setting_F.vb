@@ -106,6 +106,7 @@ Public Class Setting_F
         TextBox14.Text = ReadINI("Company", "Co_Yuubin", "")                                       '郵便番号
         Label31.Text = Nothing                                                                   '認証テキスト
         IniFileName = DefiniFileName
+        Regset()                                                                                 '登録情報タブ（使用期限・登録ID）
         TextBox13.Text = ReadINI("Main_F", "zei", 0.1) * 100                                     '消費税率テキスト
         ' Filling the text boxes above raises TextChanged and sets ChgFlg, so it is cleared only
         ' after they are loaded. Otherwise closing would always ask to save company details.
