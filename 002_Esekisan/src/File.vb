@@ -37,6 +37,7 @@ Module File
                 End If
                 hProcess.Close()
                 hProcess.Dispose()
+                hProcess = Nothing
             End If
         Catch ex As Exception
             MsgBox("ヘルプファイルは手動で閉じてください")
@@ -51,9 +52,9 @@ Module File
             ' A running help program is brought to the front instead of starting a second copy.
             ' The INI values below are written in both cases.
             If ProcessFlg("EsekisanHelp") = True Then
-                AppActivate("EsekisanHelp")
+                If hProcess Is Nothing Then AppActivate("EsekisanHelp") Else AppActivate(hProcess.Id) 'Monoでは題名で探せない
             Else
-                hProcess = Process.Start(VerLocalPath & HelpFileName)
+                hProcess = Process.Start(IO.Path.Combine(My.Application.Info.DirectoryPath, HelpFileName)) 'Monoは「\」の混じるパスでは.configを読まない
             End If
             WriteINI("Help_F", "Key", Key)
             WriteINI("Help_F", "Label", Lbl)
@@ -73,6 +74,8 @@ Module File
         Dim Flg As Boolean = False
         Dim p() As System.Diagnostics.Process
         p = System.Diagnostics.Process.GetProcessesByName(Sstr) '"Excel"
+        ' Monoでは他のプログラムの名前はどれも"mono-sgen"になるので、HelpShowが起動したものはhProcessで見る
+        If p.Length = 0 AndAlso hProcess IsNot Nothing AndAlso Not hProcess.HasExited Then p = {hProcess}
         Dim nullstr As String = String.Empty
         ' The loop variable is a new local; it does not change the module field hProcess.
         For Each hProcess As System.Diagnostics.Process In p
