@@ -12,6 +12,7 @@ Public Class MainWindowTests
                          Dim estimateFile As String = NewEstimateFile("start")
                          Reset("[Main]" & vbLf & "DefFilePath=" & estimateFile & vbLf)
                          Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(RegSetting.DefRegkey, False)
+                         webmodule.regkey = Nothing  ' as a new start finds it: webmodule opens the key once per process
                          Esekisan.My.MySettings.Default.RegSetFlg = False
 
                          Dim main As Main_F = Esekisan.My.MyProject.Forms.Main_F

@@ -88,7 +88,9 @@ Public Module ProgramDriver
                 Messages.Add(CStr(text.GetValue(f)))
                 Dim buttons As Button() = CType(f.GetType().GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button())
                 Dim wanted As DialogResult = If(Answers.Count > 0, Answers.Dequeue(), buttons.First(Function(b) b IsNot Nothing).DialogResult)
-                Dim button As Button = buttons.FirstOrDefault(Function(b) b IsNot Nothing AndAlso b.DialogResult = wanted)
+                ' Mono's message box buttons are known by their text (Yes, No, ...), not by DialogResult
+                Dim button As Button = If(buttons.FirstOrDefault(Function(b) b IsNot Nothing AndAlso b.Text = wanted.ToString()),
+                                          buttons.FirstOrDefault(Function(b) b IsNot Nothing AndAlso b.DialogResult = wanted))
                 If button Is Nothing Then button = buttons.First(Function(b) b IsNot Nothing)
                 button.PerformClick()
                 Continue For
