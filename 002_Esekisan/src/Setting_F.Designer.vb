@@ -192,7 +192,6 @@ Partial Class Setting_F
         Me.Label36.TabIndex = 32
         Me.Label36.Text = "左の「ファイルで認証」ボタンをクリックしてファイルを選択するか" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "下の枠の中" &
     "に認証用ファイルをドラッグしてください"
-        Me.Label36.Visible = False
         '
         'Label34
         '
@@ -205,7 +204,6 @@ Partial Class Setting_F
         Me.Label34.Text = "ここに認証用ファイルを" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "ドラッグしてください"
         Me.Label34.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         Me.ToolTip1.SetToolTip(Me.Label34, "インポートする認証用ファイルをここにドラッグしてください")
-        Me.Label34.Visible = False
         '
         'CheckBox6
         '
@@ -218,7 +216,6 @@ Partial Class Setting_F
         Me.ToolTip1.SetToolTip(Me.CheckBox6, "チェックを入れれば、有効期限が近づくと" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "自動的にサーバーと確認を取りま" &
         "す")
         Me.CheckBox6.UseVisualStyleBackColor = True
-        Me.CheckBox6.Visible = False
         '
         'Label28
         '
@@ -229,7 +226,6 @@ Partial Class Setting_F
         Me.Label28.Size = New System.Drawing.Size(44, 12)
         Me.Label28.TabIndex = 21
         Me.Label28.Text = "Label28"
-        Me.Label28.Visible = False
         '
         'Label29
         '
@@ -240,7 +236,6 @@ Partial Class Setting_F
         Me.Label29.Size = New System.Drawing.Size(44, 12)
         Me.Label29.TabIndex = 20
         Me.Label29.Text = "Label29"
-        Me.Label29.Visible = False
         '
         'Label30
         '
@@ -250,7 +245,6 @@ Partial Class Setting_F
         Me.Label30.Size = New System.Drawing.Size(44, 12)
         Me.Label30.TabIndex = 19
         Me.Label30.Text = "Label30"
-        Me.Label30.Visible = False
         '
         'Label31
         '
@@ -262,7 +256,6 @@ Partial Class Setting_F
         Me.Label31.Size = New System.Drawing.Size(50, 13)
         Me.Label31.TabIndex = 18
         Me.Label31.Text = "Label31"
-        Me.Label31.Visible = False
         '
         'Button12
         '
@@ -273,7 +266,6 @@ Partial Class Setting_F
         Me.Button12.Text = "登録IDを" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "クリップボードへコピー"
         Me.ToolTip1.SetToolTip(Me.Button12, "登録IDをクリップボードにコピーします")
         Me.Button12.UseVisualStyleBackColor = True
-        Me.Button12.Visible = False
         '
         'Panel3
         '
@@ -284,7 +276,6 @@ Partial Class Setting_F
         Me.Panel3.Name = "Panel3"
         Me.Panel3.Size = New System.Drawing.Size(119, 114)
         Me.Panel3.TabIndex = 16
-        Me.Panel3.Visible = False
         '
         'Button14
         '
@@ -340,7 +331,6 @@ Partial Class Setting_F
         Me.Panel4.Name = "Panel4"
         Me.Panel4.Size = New System.Drawing.Size(332, 51)
         Me.Panel4.TabIndex = 12
-        Me.Panel4.Visible = False
         '
         'Lb2
         '
@@ -1219,6 +1209,7 @@ Partial Class Setting_F
         Me.Label42.ForeColor = System.Drawing.Color.Red
         Me.Label42.Location = New System.Drawing.Point(18, 58)
         Me.Label42.Name = "Label42"
+        Me.Label42.Visible = False
         Me.Label42.Size = New System.Drawing.Size(523, 65)
         Me.Label42.TabIndex = 19
         Me.Label42.Text = "2022/7/22" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "ver3000以降より無償で制限なく利用できます" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "強制" &
