@@ -37,6 +37,7 @@ Module File
                 End If
                 hProcess.Close()
                 hProcess.Dispose()
+                hProcess = Nothing
             End If
         Catch ex As Exception
             MsgBox("ヘルプファイルは手動で閉じてください")
@@ -51,9 +52,9 @@ Module File
             ' A running help program is brought to the front instead of starting a second copy.
             ' The INI values below are written in both cases.
             If ProcessFlg("EsekisanHelp") = True Then
-                AppActivate("EsekisanHelp")
+                If hProcess Is Nothing Then AppActivate("EsekisanHelp") Else AppActivate(hProcess.Id) 'Monoでは題名で探せない
             Else
-                hProcess = Process.Start(VerLocalPath & HelpFileName)
+                hProcess = Process.Start(IO.Path.Combine(My.Application.Info.DirectoryPath, HelpFileName)) 'Monoは「\」の混じるパスでは.configを読まない
             End If
             WriteINI("Help_F", "Key", Key)
             WriteINI("Help_F", "Label", Lbl)
@@ -73,6 +74,8 @@ Module File
         Dim Flg As Boolean = False
         Dim p() As System.Diagnostics.Process
         p = System.Diagnostics.Process.GetProcessesByName(Sstr) '"Excel"
+        ' Monoでは他のプログラムの名前はどれも"mono-sgen"になるので、HelpShowが起動したものはhProcessで見る
+        If p.Length = 0 AndAlso hProcess IsNot Nothing AndAlso Not hProcess.HasExited Then p = {hProcess}
         Dim nullstr As String = String.Empty
         ' The loop variable is a new local; it does not change the module field hProcess.
         For Each hProcess As System.Diagnostics.Process In p
@@ -1377,7 +1380,6 @@ Module File
                     .Columns.Append("ID", ADOX.DataTypeEnum.adVarWChar)
                 End With
                 cat.Tables(tbl.Name).Keys.Append(key, ADOX.KeyTypeEnum.adKeyPrimary)
-                cat.Tables.Delete("Tmp")
 
             End If
 
@@ -1489,6 +1491,8 @@ Module File
             If ver = "1.8" Or ver = "1.9" Then
                 Cb.DataAdapter = da_Koumoku
                 da_Koumoku.Update(ds, "Koumokutbl")
+                ' The old work items are copied into the rebuilt table above, so Tmp goes only now.
+                cat.Tables.Delete("Tmp")
             End If
             Cb.DataAdapter = da_Keihi
             da_Keihi.Update(ds, "keihitbl")

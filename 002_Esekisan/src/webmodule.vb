@@ -8,7 +8,7 @@ Module webmodule
     Public FileAuthenticationDecFileName As String
     Public DlogFile As String
 
-    Public DownLoadUrl As String = "https://vendor.example/download/data/"
+    Public DownLoadUrl As String = INI.ReadINI("Main", "DownLoadUrl", "https://vendor.example/download/data/")   'INI [Main] DownLoadUrl で配布サーバーを差し替えられる
     Public NetAuthenticationEncFileName As String = "GlobalSet.pey"
     Public NetAuthenticationDecFileName As String = "GlobalSet.txt"
     Public VerAfileName As String = "NewEsekisanVer.pex"
@@ -346,7 +346,6 @@ Module webmodule
             IO.File.Delete(VerLocalPath & FileAuthenticationDecFileName)
             My.Application.Log.WriteEntry(DateTime.Now.ToString & " : FileAuthentication End")
             INI.WriteINI("Authentication", "PezFilePath", File.MyPathfromPath(DlogFile))
-            LoadPez = True
         Catch ex As Exception
             ErrMsg(ex.Message, ex.StackTrace, ex.TargetSite.ToString)
             LoadPez = False
@@ -414,7 +413,7 @@ Module webmodule
                         If MessageBox.Show("ダウンロードするファイルはすでにあります" & vbCrLf & GetFileName & vbCrLf &
                              "ダウンロードするとファイルは上書きされます " & vbCrLf & "ダウンロードしますか？", "確認", MessageBoxButtons.YesNo) = DialogResult.No Then Exit Sub
                     End If
-                    My.Computer.Network.DownloadFile(DownLoadUrl & GetFileName, SekisanDownLoadPath & GetFileName, "", "", True, 60000, True, FileIO.UICancelOption.DoNothing)
+                    My.Computer.Network.DownloadFile(DownLoadUrl & GetFileName, SekisanDownLoadPath & GetFileName, "", "", False, 60000, True, FileIO.UICancelOption.DoNothing) 'Monoでは進行状況の画面(showUI)を出すと例外になる
                     MessageBox.Show("ダウンロードしました" & vbCrLf & GetFileName & vbCrLf & "セットアップは見積書作成を閉じてから実行してください")
                     System.Diagnostics.Process.Start(SekisanDownLoadPath)
                 End If
