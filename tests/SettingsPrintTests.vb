@@ -180,12 +180,8 @@ Public Class SettingsPrintTests
                          Dim dir As String = Path.GetDirectoryName(estimateFile)
                          Dim first As String = Directory.CreateDirectory(Path.Combine(dir, "見積フォルダ")).FullName
                          Dim second As String = Directory.CreateDirectory(Path.Combine(dir, "gone")).FullName
-                         ' The desktop's opener: a script first on the PATH that notes what it was given.
-                         Dim opened As String = Path.Combine(dir, "opened.txt")
-                         System.IO.File.WriteAllText(Path.Combine(dir, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > '" & opened & "'" & vbLf)
-                         Process.Start("chmod", "+x " & Path.Combine(dir, "xdg-open")).WaitForExit()
-                         Dim oldPath As String = Environment.GetEnvironmentVariable("PATH")
-                         Environment.SetEnvironmentVariable("PATH", dir & ":" & oldPath)
+                         Dim oldPath As String = Nothing
+                         Dim opened As String = FakeOpener(dir, "folders", oldPath)
                          Dim main As Main_F = StartMain()
                          Try
                              OnFolders(Sub(f)
@@ -214,6 +210,37 @@ Public Class SettingsPrintTests
                              Assert.Equal({second, first}, listed)
                              Assert.Equal({"指定したフォルダがありません"}, Messages)
                              WaitFor(Function() System.IO.File.Exists(opened) AndAlso System.IO.File.ReadAllText(opened).Trim() = first, what:="the folder to be opened")
+                         Finally
+                             Environment.SetEnvironmentVariable("PATH", oldPath)
+                             CloseMain(main)
+                         End Try
+                     End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' logファイルを開く: the program's log file is handed to the desktop's opener (xdg-open here).
+    ''' </summary>
+    <Fact>
+    Public Sub LogFileButtonOpensTheLog()
+        UiThread.Run(Sub()
+                         Dim estimateFile As String = Start("log", "")
+                         Dim oldPath As String = Nothing
+                         Dim opened As String = FakeOpener(Path.GetDirectoryName(estimateFile), "log", oldPath)
+                         Dim main As Main_F = StartMain()
+                         Try
+                             Dim failure As Exception = Nothing
+                             OnSettings(Sub(f)
+                                            f.TabControl1.SelectedTab = f.TabPage5
+                                            Try
+                                                f.Button13.PerformClick()
+                                            Catch ex As Exception
+                                                failure = ex
+                                            End Try
+                                        End Sub)
+                             main.ToolStripButton7.PerformClick()
+                             Assert.Null(failure)
+                             Dim logFile As String = Esekisan.My.MyProject.Application.Log.DefaultFileLogWriter.FullLogFileName
+                             WaitFor(Function() System.IO.File.Exists(opened) AndAlso System.IO.File.ReadAllText(opened).Trim() = logFile, what:="the log to be opened")
                          Finally
                              Environment.SetEnvironmentVariable("PATH", oldPath)
                              CloseMain(main)
@@ -378,6 +405,19 @@ Public Class SettingsPrintTests
     Private Sub WriteOffice(text As String)
         System.IO.File.WriteAllText(Path.Combine(ProgramDir, "Office.ini"), text, System.Text.Encoding.GetEncoding("shift_jis"))
     End Sub
+
+    ' The desktop's opener for a test: a script named xdg-open in a folder of its own, put first on
+    ' the PATH, that writes what it was given to the file whose path it returns. oldPath gets the
+    ' PATH to put back.
+    Private Function FakeOpener(dir As String, name As String, ByRef oldPath As String) As String
+        Dim bin As String = Directory.CreateDirectory(Path.Combine(dir, name & "-bin")).FullName
+        Dim opened As String = Path.Combine(bin, "opened.txt")
+        System.IO.File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > '" & opened & "'" & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(bin, "xdg-open")).WaitForExit()
+        oldPath = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", bin & ":" & oldPath)
+        Return opened
+    End Function
 
     Private Function StartMain() As Main_F
         Dim main As Main_F = Esekisan.My.MyProject.Forms.Main_F
