@@ -429,8 +429,9 @@ Public Class Setting_F
         End If
         '材料マスタをエクセルで開く
         Dim hProcess As New Process()
-        ' 開くファイルを指定する。
-        hProcess.StartInfo.FileName = MasFileName
+        ' 開くファイルを指定する。Mono 6.8はファイルをシェルで開けない(例外は下で握りつぶされる)ので、Linuxではxdg-openに渡す
+        hProcess.StartInfo.FileName = If(Environment.OSVersion.Platform = PlatformID.Unix, "xdg-open", MasFileName)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then hProcess.StartInfo.Arguments = """" & MasFileName & """"
         Try
             ' プロセスを開始する。
             hProcess.Start()
