@@ -7,7 +7,6 @@ Partial Public Class Zaimas_f
     Friend WithEvents TreeView2 As System.Windows.Forms.TreeView
 
     Dim MasFileName As String
-    Dim NullStr As String
     Dim MasTbl As DataTable
     Private buview As New DataView
     Private ZaiView As New DataView
@@ -32,8 +31,7 @@ Partial Public Class Zaimas_f
                 TreeView1.Nodes.Clear()                             ' ツリー表示クリア
                 Bun = NullStr                                       ' 分類名(前)クリア
                 Bun2 = NullStr
-                ' ZaiView is bound to MasTbl here, not when the table is loaded, so the grid shows
-                ' the new master only after this runs.
+                ' ZaimasLoad has already bound ZaiView to MasTbl, so the grid has its columns.
                 ZaiView.Table = MasTbl
 
                 ' 分類コードでグループ化
@@ -243,7 +241,7 @@ Partial Public Class Zaimas_f
         CheckBox11.Checked = INI.ReadINI("ZaiMaster", "MasEnter", False)
         Dim KouNo As Integer = INI.ReadINI("ZaiMaster", "MasKou", 1)
         ' Panel2 holds the labour-rate boxes (MasKou) and Panel1 the unit-price boxes (MasTan).
-        ' Checking one unchecks the others through CheckStateChanged.
+        ' Checking one unchecks the others through CheckedChanged.
         For Each ctl As CheckBox In Panel2.Controls
             ' Tag is compared to the INI number by late binding, so each box's Tag must hold a
             ' value convertible to a number. If no Tag matches, the designer's check state is
@@ -301,6 +299,7 @@ Partial Public Class Zaimas_f
             ' Copy makes MasTbl separate from the loader's dataset, so later filtering and binding
             ' here do not touch it.
             MasTbl = LoadZairyoMaster.LoadMasTerDset.Tables("LoadMasTerTbl").Copy
+            ZaiView.Table = MasTbl
 
             DataGridView1.DataSource = ZaiView
             ZaiView.RowFilter = ""
@@ -543,11 +542,11 @@ Partial Public Class Zaimas_f
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub CheckBox1_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckStateChanged, CheckBox1.CheckStateChanged, CheckBox3.CheckStateChanged, CheckBox4.CheckStateChanged
+    Private Sub CheckBox1_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox2.CheckedChanged, CheckBox1.CheckedChanged, CheckBox3.CheckedChanged, CheckBox4.CheckedChanged
 
         Dim chk As CheckBox = CType(sender, CheckBox)
 
-        ' Unchecking the other boxes raises their CheckStateChanged with Unchecked, which does
+        ' Unchecking the other boxes raises their CheckedChanged with Unchecked, which does
         ' nothing, so this does not recurse.
         If chk.CheckState = CheckState.Checked Then
             For Each ctl As CheckBox In Panel1.Controls
@@ -565,7 +564,7 @@ Partial Public Class Zaimas_f
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub CheckBox11_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox11.CheckStateChanged, CheckBox12.CheckStateChanged, CheckBox14.CheckStateChanged, CheckBox13.CheckStateChanged
+    Private Sub CheckBox11_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox11.CheckedChanged, CheckBox12.CheckedChanged, CheckBox14.CheckedChanged, CheckBox13.CheckedChanged
 
         Dim chk As CheckBox = CType(sender, CheckBox)
 

@@ -221,6 +221,7 @@ Partial Public Class Zaimas_f
                 Me.ToolStripProgressBar1.Value = 0
                 ' On failure the old rows come back and the view is filtered to '999' again.
                 sekisan.ZairyoInputTbl = TmpTbl.Copy
+                sekisan.ZaiInputView.Table = sekisan.ZairyoInputTbl
                 sekisan.ZaiInputView.RowFilter = "分類コード = '999'"
                 TmpTbl.Clear()
                 Exit Function
