@@ -198,14 +198,16 @@ Public Class MaterialMasterTests
     End Sub
 
     ''' <summary>
-    ''' The start checks and loads the master the settings name; an estimate file whose categories
-    ''' differ from the master's, dropped on the list, makes File.BunChk refuse the master.
+    ''' The start checks and loads the master the settings name; another workbook dropped on the
+    ''' list replaces it; an estimate file whose categories differ from the master's, dropped on the
+    ''' list, makes File.BunChk refuse the master.
     ''' </summary>
     <Fact>
     Public Sub StartLoadsTheMasterAndBunChkComparesCategories()
         UiThread.Run(Sub()
                          Dim file As String = EstimateFile("start")
                          Dim book As String = MasterBook("start", file)
+                         Dim other As String = MasterBook("dropped", file, Sub(rows) rows.RemoveAt(0))
                          Dim renamed As String = EstimateFile("renamed")
                          Exec(renamed, "UPDATE 分類マスタ SET 分類名 = '電線管類' WHERE 分類コード = 'A003'")
                          Dim main As Main_F = StartMain(file, "[ZaiMaster]" & vbLf & "MasFileName=" & book & vbLf)
@@ -213,7 +215,13 @@ Public Class MaterialMasterTests
                          Assert.True(sekisan.MasterFileChkFlg)
                          Assert.Equal(5, LoadZairyoMaster.LoadMasTerDset.Tables("LoadMasTerTbl").Rows.Count)
 
-                         Drop(Find(Of DataGridView)(main, "DataGridView1"), renamed)
+                         Dim list As DataGridView = Find(Of DataGridView)(main, "DataGridView1")
+                         Drop(list, other)
+                         Assert.Equal("材料マスタファイル：" & other, main.Label4.Text)
+                         Assert.Equal(other, INI.ReadINI("ZaiMaster", "MasFileName", ""))
+                         Assert.Equal(4, LoadZairyoMaster.LoadMasTerDset.Tables("LoadMasTerTbl").Rows.Count)
+
+                         Drop(list, renamed)
                          Assert.Equal(renamed, sekisan.DefFilePath)
                          Assert.False(sekisan.MasterFileChkFlg)
                          Assert.Contains(Messages, Function(m) m.StartsWith("現在設定してある材料マスタと分類名或いは分類コードが一致しないため"))
@@ -224,7 +232,8 @@ Public Class MaterialMasterTests
     ''' <summary>
     ''' Zaimas_f from a breakdown: the tree filters the master, a picked row fills the inputs from the
     ''' chosen price and labour columns, three lines are added (button, F12, Enter) at the category
-    ''' and remark rates, one is deleted after asking, and OK saves the rest into the breakdown.
+    ''' and remark rates, one is deleted after asking, a typed name joins the history, and OK saves
+    ''' the lines into the breakdown.
     ''' </summary>
     <Fact>
     Public Sub MaterialEntryAddsMasterLinesToTheBreakdown()
@@ -274,15 +283,55 @@ Public Class MaterialMasterTests
                                                                       z.ToolStripMenuItem4.PerformClick()
                                                                       Assert.Contains("選択した項目は 1 件あります" & vbCrLf & "この項目を削除しますか", Messages)
                                                                       Assert.Equal(2, z.DataGridView3.Rows.Count)
+                                                                      Raise(z.ZaiInCb12, "OnKeyPress", New KeyPressEventArgs("特"c))
+                                                                      z.ZaiInCb12.Text = "特注ケーブル"
+                                                                      Raise(z.ZaiInCb12, "OnValidated", EventArgs.Empty)
                                                                       z.OK_Button.PerformClick()
                                                                   End Sub)
                                            End Sub)
                          CloseMain(main)
+                         Assert.Equal("特注ケーブル", INI.ReadINI("Utiwake", "RirekiZaiMei0", ""))
                          Assert.Contains("IV電線", picker)
                          Assert.Contains("VVF", picker)
                          Dim saved As DataTable = Query(file, "SELECT 分類コード, 材料名, IFNULL(規格, ''), 原価数量, 提出数量, 原価単価, 提出単価 FROM 材料集計表 WHERE 見積コード = 'E1' ORDER BY 材料番号")
                          Assert.Equal({"A001 IV電線 2.0mm 100 110 65 78", "A002 キャブタイヤ  10 10 280 280"},
                                       From r As DataRow In saved.Rows Select String.Join(" ", r.ItemArray))
+                     End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Zaimas_f's master menu: reload reads the workbook again (a changed price is picked), and open
+    ''' hands the workbook to the desktop (xdg-open, here a stand-in script that notes its argument).
+    ''' </summary>
+    <Fact>
+    Public Sub MaterialEntryReloadsAndOpensTheMaster()
+        UiThread.Run(Sub()
+                         Dim file As String = EstimateFile("menus")
+                         Dim book As String = MasterBook("menus", file)
+                         Dim bin As String = Path.Combine(Path.GetDirectoryName(file), "bin")
+                         Dim opened As String = Path.Combine(bin, "opened.txt")
+                         Directory.CreateDirectory(bin)
+                         System.IO.File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > """ & opened & """" & vbLf)
+                         Process.Start("chmod", "+x """ & Path.Combine(bin, "xdg-open") & """").WaitForExit()
+                         Dim searchPath As String = Environment.GetEnvironmentVariable("PATH")
+                         Environment.SetEnvironmentVariable("PATH", bin & ":" & searchPath)
+                         Dim main As Main_F = StartMain(file, "[ZaiMaster]" & vbLf & "MasFileName=" & book & vbLf)
+                         Try
+                             InBreakdown(main, Sub(u) InMaterialEntry(u, Sub(z)
+                                                                             MasterBook("menus", file, Sub(rows) rows(0)(5) = 52)
+                                                                             z.マスタファイルリロードToolStripMenuItem.PerformClick()
+                                                                             z.TreeView1.SelectedNode = z.TreeView1.Nodes("A001").Nodes(0)
+                                                                             ClickCell(z.DataGridView1, 3, 0)
+                                                                             Assert.Equal("52", z.ZaiInTxt16.Text)
+                                                                             z.マスタファイルをエクセルで開くToolStripMenuItem.PerformClick()
+                                                                             WaitFor(Function() System.IO.File.Exists(opened), what:="the desktop to be asked")
+                                                                             z.Cancel_Button.PerformClick()
+                                                                         End Sub))
+                         Finally
+                             Environment.SetEnvironmentVariable("PATH", searchPath)
+                         End Try
+                         CloseMain(main)
+                         Assert.Equal(book, System.IO.File.ReadAllText(opened).Trim())
                      End Sub)
     End Sub
 
