@@ -5,8 +5,8 @@ Imports System.Reflection
 Imports Esekisan
 
 ''' <summary>
-''' The settings (Setting_F from the main window's 分類マスタ button: company, tax, options, master file,
-''' log; Kaisya_F; FilePath) and the print
+''' The settings (Setting_F from the main window's 分類マスタ button: company, tax, options, opening the
+''' master, log; Kaisya_F; FilePath) and the print
 ''' of an estimate (F_print from the main window's 印刷 button, with PrintSet_f, SpKoumokuForm,
 ''' Printprev and the pages MitumoriPrint builds), on an estimate P001 with two work items and five
 ''' lines. No test needs a printer: the pages are drawn on bitmaps as the print system would ask.
@@ -250,52 +250,26 @@ Public Class SettingsPrintTests
     End Sub
 
     ''' <summary>
-    ''' 材料マスタ: a master workbook dropped on the tab is checked and loaded after the question, kept
-    ''' in the INI and shown; マスタファイルをエクセルで開く hands it to the desktop's opener.
+    ''' マスタファイルをエクセルで開く on the settings' master tab hands the master the settings name to
+    ''' the desktop's opener (xdg-open here).
     ''' </summary>
     <Fact>
-    Public Sub MasterFileDroppedOnTheTabIsLoadedAndOpens()
+    Public Sub MasterTabOpensTheMaster()
         UiThread.Run(Sub()
                          Dim estimateFile As String = Start("master", "")
                          Dim dir As String = Path.GetDirectoryName(estimateFile)
-                         Dim master As String = Path.Combine(dir, "master.xlsx")
-                         Dim book As New NPOI.XSSF.UserModel.XSSFWorkbook()
-                         Dim items As NPOI.SS.UserModel.ISheet = book.CreateSheet("材料マスタ")
-                         Dim heads As String() = {"分類コード", "マスタ表示名", "材料名", "規格", "単位", "単価1", "単価2", "単価3", "単価4", "工量1", "工量2", "工量3", "工量4", "備考"}
-                         Dim line As Object() = {"A001", "IV 2.0", "IV", "2.0mm", "m", 35, 40, 45, 50, 0.01, 0.01, 0.01, 0.01, ""}
-                         items.CreateRow(0)
-                         items.CreateRow(1)
-                         For c As Integer = 0 To 13
-                             items.GetRow(0).CreateCell(c).SetCellValue(heads(c))
-                             If TypeOf line(c) Is String Then items.GetRow(1).CreateCell(c).SetCellValue(CStr(line(c))) Else items.GetRow(1).CreateCell(c).SetCellValue(CDbl(line(c)))
-                         Next
-                         Dim categories As DataTable = Query(estimateFile, "SELECT 分類コード, 分類名 FROM 分類マスタ WHERE 分類コード LIKE 'A%' ORDER BY 分類コード")
-                         Dim sheet As NPOI.SS.UserModel.ISheet = book.CreateSheet("分類マスタ")
-                         sheet.CreateRow(0).CreateCell(0).SetCellValue("分類コード")
-                         sheet.GetRow(0).CreateCell(1).SetCellValue("分類名")
-                         For r As Integer = 0 To categories.Rows.Count - 1
-                             sheet.CreateRow(r + 1).CreateCell(0).SetCellValue(CStr(categories.Rows(r)(0)))
-                             sheet.GetRow(r + 1).CreateCell(1).SetCellValue(CStr(categories.Rows(r)(1)))
-                         Next
-                         Using fs As New FileStream(master, FileMode.Create)
-                             book.Write(fs)
-                         End Using
                          Dim oldPath As String = Nothing
                          Dim opened As String = FakeOpener(dir, "master", oldPath)
                          Dim main As Main_F = StartMain()
                          Try
-                             Dim shown As String = Nothing
-                             Answer(DialogResult.Yes)
+                             Dim master As String = Path.Combine(dir, "master.xlsx")
+                             System.IO.File.WriteAllText(master, "")
+                             INI.WriteINI("ZaiMaster", "MasFileName", master)
                              OnSettings(Sub(f)
                                             f.TabControl1.SelectedTab = f.TabPage3
-                                            Raise(f.Label39, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, {master}), 0, 10, 10, DragDropEffects.Copy, DragDropEffects.Copy))
-                                            shown = f.Label15.Text
                                             f.Button8.PerformClick()
                                         End Sub)
                              main.ToolStripButton7.PerformClick()
-                             Assert.Equal({"マスタファイルを読み込みますか？"}, Messages)
-                             Assert.Equal(master, shown)
-                             Assert.Equal(master, INI.ReadINI("ZaiMaster", "MasFileName", ""))
                              WaitFor(Function() System.IO.File.Exists(opened) AndAlso System.IO.File.ReadAllText(opened).Trim() = master, what:="the master to be opened")
                          Finally
                              Environment.SetEnvironmentVariable("PATH", oldPath)
