@@ -110,8 +110,9 @@ Public Class SettingsPrintTests
     End Sub
 
     ''' <summary>
-    ''' The options: the update check set on is still on when the settings open again (opening them
-    ''' used to write it off), and the drag confirmation set off is saved when they close.
+    ''' The options: the update check and the automatic authentication set on are still on when the
+    ''' settings open again (opening them used to write both off), and the drag confirmation set off
+    ''' is saved when they close.
     ''' </summary>
     <Fact>
     Public Sub OptionsKeepTheirStateWhenTheSettingsOpenAgain()
@@ -122,14 +123,17 @@ Public Class SettingsPrintTests
                              OnSettings(Sub(f)
                                             f.CheckBox4.Checked = True
                                             f.CheckBox7.Checked = False
+                                            f.CheckBox6.Checked = False
+                                            f.CheckBox6.Checked = True
                                         End Sub)
                              main.ToolStripButton7.PerformClick()
                              Dim shown As Boolean() = Nothing
-                             OnSettings(Sub(f) shown = {f.CheckBox4.Checked, f.CheckBox7.Checked})
+                             OnSettings(Sub(f) shown = {f.CheckBox4.Checked, f.CheckBox7.Checked, f.CheckBox6.Checked})
                              main.ToolStripButton7.PerformClick()
-                             Assert.Equal({True, False}, shown)
+                             Assert.Equal({True, False, True}, shown)
                              Assert.Equal("True", INI.ReadINI("Setting_F", "VerChk", ""))
                              Assert.Equal("False", INI.ReadINI("Setting_F", "DragChk", ""))
+                             Assert.Equal("True", INI.ReadINI("Authentication", "Chk", ""))
                          Finally
                              CloseMain(main)
                          End Try

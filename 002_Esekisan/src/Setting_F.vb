@@ -628,7 +628,7 @@ Public Class Setting_F
     End Sub
 
     Private Sub CheckBox6_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox6.CheckedChanged
-        WriteINI("Authentication", "Chk", False)
+        WriteINI("Authentication", "Chk", CheckBox6.Checked)
     End Sub
 
     Private Sub CheckBox8_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox8.CheckedChanged
