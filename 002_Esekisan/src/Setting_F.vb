@@ -288,7 +288,7 @@ Public Class Setting_F
         TextBox12.SelectAll()
     End Sub
 
-    Private Sub TextBox12_TextChanged(sender As Object, e As EventArgs) Handles TextBox12.TextAlignChanged
+    Private Sub TextBox12_TextChanged(sender As Object, e As EventArgs) Handles TextBox12.TextChanged
         If TextBox12.Text = Nothing Then
             Button3.Enabled = False
             Button5.Enabled = False
@@ -300,7 +300,7 @@ Public Class Setting_F
         Call NewChk()
     End Sub
 
-    Private Sub TextBox11_TextChanged(sender As Object, e As EventArgs) Handles TextBox11.TextAlignChanged
+    Private Sub TextBox11_TextChanged(sender As Object, e As EventArgs) Handles TextBox11.TextChanged
         Button3.Enabled = False
         Button5.Enabled = False
         If TextBox11.Text = Nothing Then
