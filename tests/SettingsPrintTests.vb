@@ -5,8 +5,8 @@ Imports System.Reflection
 Imports Esekisan
 
 ''' <summary>
-''' The settings (Setting_F from the main window's 分類マスタ button: company, tax, options, opening the
-''' master, log; Kaisya_F; FilePath) and the print
+''' The settings (Setting_F from the main window's 分類マスタ button: company, tax, options, category
+''' name, opening the master, log; Kaisya_F; FilePath) and the print
 ''' of an estimate (F_print from the main window's 印刷 button, with PrintSet_f, SpKoumokuForm,
 ''' Printprev and the pages MitumoriPrint builds), on an estimate P001 with two work items and five
 ''' lines. No test needs a printer: the pages are drawn on bitmaps as the print system would ask.
@@ -134,6 +134,34 @@ Public Class SettingsPrintTests
                              Assert.Equal("True", INI.ReadINI("Setting_F", "VerChk", ""))
                              Assert.Equal("False", INI.ReadINI("Setting_F", "DragChk", ""))
                              Assert.Equal("True", INI.ReadINI("Authentication", "Chk", ""))
+                         Finally
+                             CloseMain(main)
+                         End Try
+                     End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' 分類マスタ tab: clearing the selected category's name turns 更新 and 削除 off, so a category
+    ''' can't be renamed to nothing; typing a name over the selected one leaves 更新 on.
+    ''' </summary>
+    <Fact>
+    Public Sub ClearedCategoryNameCannotBeSaved()
+        UiThread.Run(Sub()
+                         Start("category", "")
+                         Dim main As Main_F = StartMain()
+                         Try
+                             Dim buttons As New List(Of Boolean)
+                             OnSettings(Sub(f)
+                                            f.TabControl1.SelectedTab = f.TabPage4
+                                            f.DataGridView1.CurrentCell = f.DataGridView1.Rows(2).Cells(0)
+                                            Raise(f.DataGridView1, "OnCellClick", New DataGridViewCellEventArgs(0, 2))
+                                            f.TextBox12.Text = "電線管類"
+                                            buttons.AddRange({f.Button3.Enabled, f.Button5.Enabled})
+                                            f.TextBox12.Text = ""
+                                            buttons.AddRange({f.Button3.Enabled, f.Button5.Enabled})
+                                        End Sub)
+                             main.ToolStripButton7.PerformClick()
+                             Assert.Equal({True, True, False, False}, buttons)
                          Finally
                              CloseMain(main)
                          End Try
