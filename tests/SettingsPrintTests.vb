@@ -203,8 +203,9 @@ Public Class SettingsPrintTests
     End Sub
 
     ''' <summary>
-    ''' 登録フォルダ: dropped folders are listed, moved and kept for the next opening; a double click
-    ''' hands the folder to the desktop's opener (xdg-open here), and one that is gone is refused.
+    ''' 登録フォルダ: dropped folders are listed, moved, deleted and kept for the next opening (ten at
+    ''' most); a double click hands the folder to the desktop's opener (xdg-open here), and one that
+    ''' is gone is refused.
     ''' </summary>
     <Fact>
     Public Sub FolderListKeepsDroppedFoldersAndOpensThem()
@@ -217,10 +218,13 @@ Public Class SettingsPrintTests
                          Dim opened As String = FakeOpener(dir, "folders", oldPath)
                          Dim main As Main_F = StartMain()
                          Try
+                             Dim others As String() = Enumerable.Range(1, 10).Select(Function(n) Directory.CreateDirectory(Path.Combine(dir, "folder" & n)).FullName).ToArray()
                              OnFolders(Sub(f)
-                                           Raise(f.ListBox1, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, {first, second}), 0, 10, 10, DragDropEffects.Copy, DragDropEffects.Copy))
+                                           Raise(f.ListBox1, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, {first, second}.Concat(others).ToArray()), 0, 10, 10, DragDropEffects.Copy, DragDropEffects.Copy))
                                            f.ListBox1.SelectedIndex = 1
                                            f.Button2.PerformClick()
+                                           f.ListBox1.SelectedIndex = 2
+                                           f.ToolStripMenuItem2.PerformClick()
                                        End Sub)
                              main.ToolStripButton4.PerformClick()
                              Directory.Delete(second)
@@ -240,7 +244,7 @@ Public Class SettingsPrintTests
                                        End Sub)
                              main.ToolStripButton4.PerformClick()
                              Assert.Null(failure)
-                             Assert.Equal({second, first}, listed)
+                             Assert.Equal({second, first}.Concat(others.Skip(1).Take(8)), listed)
                              Assert.Equal({"指定したフォルダがありません"}, Messages)
                              WaitFor(Function() System.IO.File.Exists(opened) AndAlso System.IO.File.ReadAllText(opened).Trim() = first, what:="the folder to be opened")
                          Finally
