@@ -730,6 +730,61 @@ L1:
         HelpShow(1230, "")
     End Sub
 
+    Private Sub ToolStripLabel3_Click(sender As Object, e As EventArgs) Handles ToolStripLabel3.Click
+        FilePath.StartPosition = FormStartPosition.CenterParent
+        FilePath.ShowDialog()
+        FilePath.Dispose()
+    End Sub
+
+    Private Sub DataGridView1_DragEnter(sender As Object, e As DragEventArgs) Handles DataGridView1.DragEnter
+        If e.Data.GetDataPresent(DataFormats.FileDrop) Then
+            e.Effect = DragDropEffects.Copy
+        Else
+            e.Effect = DragDropEffects.None
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' 材料マスタ(.xls/.xlsx)をグリッドにドロップすると、マスタファイルを選択と同じく masload_f で確認して
+    ''' 読み込む。UtiwakeDragChk が真なら先に確かめる(既定はいいえ)。読めないファイルなら前のマスタに戻す。
+    ''' </summary>
+    Private Sub DataGridView1_DragDrop(sender As Object, e As DragEventArgs) Handles DataGridView1.DragDrop
+        If Not e.Data.GetDataPresent(DataFormats.FileDrop) Then Exit Sub
+        Dim filename() As String = e.Data.GetData(DataFormats.FileDrop, False)
+        If MyPathfromExt(filename(0)) <> ".xls" And MyPathfromExt(filename(0)) <> ".xlsx" Then Exit Sub
+        If MasterFileName = filename(0) Then
+            MsgBox(filename(0) & vbCrLf & "このファイルは現在開いているファイルと同じです" & vbCrLf & "処理を中止します")
+            Exit Sub
+        End If
+        If UtiwakeDragChk AndAlso MessageBox.Show("マスタファイルを読み込みますか？", "確認", MessageBoxButtons.YesNo,
+                                                  MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) <> DialogResult.Yes Then
+            Exit Sub
+        End If
+        Dim OldName As String = MasterFileName
+        Dim OldFlg As Boolean = MasterFileChkFlg
+        Try
+            MasterFileName = filename(0)
+            masload_f.StartPosition = FormStartPosition.CenterParent
+            masload_f.ShowDialog()
+            masload_f.Dispose()
+            If MasterFileChkFlg Then
+                INI.WriteINI("ZaiMaster", "MasFileName", filename(0))
+                MasFileName = filename(0)
+                CheckBox2.Enabled = True
+                Button19.Enabled = True
+                Label52.ForeColor = Color.Black
+                LoadZaimaster()
+                ZaimasLoad()
+            Else
+                MasterFileName = OldName
+                MasterFileChkFlg = OldFlg
+                MsgBox("指定したファイルは読み込めません" & vbCrLf & "もう一度指定してください")
+            End If
+        Catch ex As Exception
+            ErrMsg(ex.Message, ex.StackTrace, ex.TargetSite.ToString())
+        End Try
+    End Sub
+
     Private Sub ZaiInTxt14_Enter(sender As System.Object, e As System.EventArgs) Handles ZaiInTxt17.Enter, ZaiInTxt16.Enter, ZaiInTxt14.Enter
         Dim tb As TextBox = DirectCast(sender, TextBox)
         ' Selecting all the text lets typing replace the old value.

@@ -286,6 +286,27 @@ Partial Public Class Utiwake_F
         KeyInFlg = True
     End Sub
 
+    ''' <summary>
+    ''' 名称と規格を合わせた文字数(全角1、半角0.5、基本計算設定の文字数と同じ数え方)を出す。グリッドの行と同じく
+    ''' LenB が ZaiMojiCnt を超えれば My.Settings.Col1 で示す。
+    ''' </summary>
+    Private Sub ZaiInCb12_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ZaiInCb12.KeyUp, ZaiInCb13.KeyUp
+        MojiCntSet(LbMojicnt1, ZaiInCb12.Text & ZaiInCb13.Text)
+    End Sub
+
+    Private Sub KeiInCb22_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles KeiInCb22.KeyUp, KeiInCb23.KeyUp
+        MojiCntSet(LbMojicnt2, KeiInCb22.Text & KeiInCb23.Text)
+    End Sub
+
+    Private Sub MojiCntSet(ByVal Lb As Label, ByVal Str As String)
+        Lb.Text = (LenB(Str) / 2).ToString("0.#")
+        If LenB(Str) > ZaiMojiCnt Then
+            Lb.BackColor = My.Settings.Col1
+        Else
+            Lb.BackColor = Color.Empty
+        End If
+    End Sub
+
     '重複していた場合の処理
     Private Sub ZaiInCb12_Validated(ByVal sender As Object, ByVal e As System.EventArgs) _
                 Handles ZaiInCb12.Validated, ZaiInCb13.Validated, _

@@ -433,4 +433,45 @@ Suu:
         End If
         MsgBox("正しい数値を入力してください") : GoTo Suu
     End Sub
+
+    Private Sub 別途工事に変更ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 別途工事に変更ToolStripMenuItem.Click
+        Chgkeimode(2, 1)
+    End Sub
+
+    Private Sub 全角半角ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles 全角半角ToolStripMenuItem1.Click
+        KeiStrConv(VbStrConv.Narrow)
+    End Sub
+
+    Private Sub 半角全角ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles 半角全角ToolStripMenuItem.Click
+        KeiStrConv(VbStrConv.Wide)
+    End Sub
+
+    ''' <summary>
+    ''' 労務経費グリッドで選んだ行の名称と規格を材料グリッドの文字変換と同じく全角・半角に直し、文字数の色を付け直す。
+    ''' </summary>
+    Private Sub KeiStrConv(ByVal Mode As VbStrConv)
+        Dim R As DataGridView = DataGridView2
+        Try
+            If R.SelectedRows.Count <> 0 Then
+                For Each row As DataGridViewRow In R.SelectedRows
+                    If row.Cells("材料名").Value IsNot DBNull.Value Then
+                        row.Cells("材料名").Value = StrConv(row.Cells("材料名").Value, Mode)
+                    End If
+                    If row.Cells("規格").Value IsNot DBNull.Value Then
+                        row.Cells("規格").Value = StrConv(row.Cells("規格").Value, Mode)
+                    End If
+                    If sekisan.LenB(row.Cells("材料名").Value.ToString & row.Cells("規格").Value.ToString) > sekisan.ZaiMojiCnt Then
+                        row.Cells("材料番号").Style.BackColor = My.Settings.Col1
+                    Else
+                        row.Cells("材料番号").Style.BackColor = R.DefaultCellStyle.BackColor
+                    End If
+                Next
+            Else
+                If R.RowCount <> 0 Then MsgBox("左側のセレクトボタンをクリックして行全体を選択してください")
+            End If
+            RefSet(R, True, False)
+        Catch ex As Exception
+            sekisan.ErrMsg(ex.Message, ex.StackTrace, ex.TargetSite.ToString)
+        End Try
+    End Sub
 End Class
