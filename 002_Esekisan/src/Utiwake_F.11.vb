@@ -86,6 +86,18 @@ Partial Public Class Utiwake_F
     End Sub
 
     ''' <summary>
+    ''' 工事内容を変更の10項目に、Chgzaimode 0-9 が使う備考の先頭10行の名前を出す。無い行の項目は出さない。
+    ''' </summary>
+    Private Sub ContextMenuStrip1_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
+        Dim Items() As ToolStripMenuItem = {ToolStripMenuItem101, ToolStripMenuItem102, ToolStripMenuItem103, ToolStripMenuItem104, ToolStripMenuItem105,
+                                            ToolStripMenuItem106, ToolStripMenuItem107, ToolStripMenuItem108, ToolStripMenuItem109, ToolStripMenuItem110}
+        For i As Integer = 0 To Items.Length - 1
+            Items(i).Available = i < BikouTbl.Rows.Count
+            If i < BikouTbl.Rows.Count Then Items(i).Text = BikouTbl.Rows(i)("備考").ToString
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Accepts a rate from 0.2 to 5.0 inclusive for the selected rows. An empty reply, from Cancel
     ''' or a cleared box, leaves every row unchanged.
     ''' </summary>
