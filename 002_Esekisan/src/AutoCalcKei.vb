@@ -673,9 +673,9 @@ Public Class AutoCalcKei
                                                     MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes Then
                 For Each item As DataGridViewRow In grid.SelectedRows
                     If Not item.IsNewRow Then
-                        ' Removing a row from the bound grid removes it from ZaiKeiBsce. It is
-                        ' deleted from the database on OK.
-                        grid.Rows.Remove(item)
+                        ' Deleting the row's item removes it from ZaiKeiBsce. It is deleted from
+                        ' the database on OK.
+                        CType(item.DataBoundItem, DataRowView).Delete()
                     End If
                 Next
             End If

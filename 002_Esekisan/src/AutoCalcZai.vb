@@ -798,7 +798,7 @@ Public Class AutoCalcZai
                     If row.IsNewRow = False Then
                         ' Each removal raises RowsRemoved, so totals are recalculated once per
                         ' row.
-                        DataGridView1.Rows.Remove(row)
+                        CType(row.DataBoundItem, DataRowView).Delete()
                     End If
                 Next
             End If

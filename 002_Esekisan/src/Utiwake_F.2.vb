@@ -135,6 +135,12 @@ Partial Public Class Utiwake_F
                 My.Application.Log.WriteEntry(Date.Now.ToString & " :  DataGrid1_ini実行完了")
             End If
 
+            ' Mono makes a grid's window only when the grid is first shown and binds it only then,
+            ' rebuilding the bound columns: the layout DataGrid2_ini sets on the labour grid (on its
+            ' tab) and the columns ZaimasLoad sets on the picker (on hidden Panel11) would be lost or
+            ' missing, so both windows are made here first.
+            Dim GridHandle As IntPtr = DataGridView2.Handle
+            GridHandle = DataGridView3.Handle
             DataGrid2_ini()
 
             If sekisan.LogSetFlg Then

@@ -461,7 +461,7 @@ Partial Public Class Utiwake_F
                                 ' The uncommitted new row cannot be removed, so it is left out
                                 ' even when it is selected.
                                 If Row.IsNewRow = False Then
-                                    .Rows.Remove(Row)
+                                    CType(Row.DataBoundItem, DataRowView).Delete()
                                 End If
                             Next
                         End If

@@ -19,7 +19,7 @@ Partial Public Class Utiwake_F
                             For Each li As DataGridViewRow In .SelectedRows
                                 ' The uncommitted new row cannot be removed, so it is skipped.
                                 If li.IsNewRow = False Then
-                                    .Rows.Remove(li)
+                                    CType(li.DataBoundItem, DataRowView).Delete()
                                 End If
                             Next
                         End If

@@ -110,7 +110,7 @@ Partial Public Class Utiwake_F
                 If dlgres = Windows.Forms.DialogResult.Yes Then
                     For Each rw As DataGridViewRow In dgv1.SelectedRows
                         If Not rw.IsNewRow Then
-                            dgv1.Rows.Remove(rw)
+                            CType(rw.DataBoundItem, DataRowView).Delete()
                         End If
                     Next
                 End If
@@ -174,7 +174,7 @@ Partial Public Class Utiwake_F
                 If dlgres = Windows.Forms.DialogResult.Yes Then
                     For Each rw As DataGridViewRow In dgv1.SelectedRows
                         If Not rw.IsNewRow Then
-                            dgv1.Rows.Remove(rw)
+                            CType(rw.DataBoundItem, DataRowView).Delete()
                         End If
                     Next
                 End If

@@ -62,6 +62,9 @@ Partial Public Class Utiwake_F
                 SetBcode()
                 ' When Bcode holds no * or % wildcard, LIKE matches the code exactly.
                 Zaidv.RowFilter = "分類コード LIKE '" & Bcode & "'"
+                ' Zaiset made Zaidv the source before the view had a table, and Mono builds the
+                ' columns only when the source is set, so it is set again from Nothing.
+                .DataSource = Nothing
                 .DataSource = Zaidv
                 ZaiMasDgvSet = 1
 
