@@ -118,9 +118,8 @@ Public Class AutoCalcKei
 
             '掛率が無限大（何かを割って０）の場合は１とする
             For Each row As DataGridViewRow In DataGridView1.Rows
-                If row.Cells("単価掛率").Value.ToString = "+∞" Then
+                If row.Cells("単価掛率").Value.ToString = Single.PositiveInfinity.ToString Then
                     row.Cells("単価掛率").Value = 1
-                    Exit Sub
                 End If
             Next
             AcCalcFlg = True

@@ -162,8 +162,8 @@ Public Class AutoCalcZai
             If ZatuOnlyCalcFlg = False Then
                 SetAutoZaiData()
             End If
-            ZatuzaiCalc() '計算
             DefSet()
+            ZatuzaiCalc() '計算
 
             DataGridIni()
             AcCalcFlg = True

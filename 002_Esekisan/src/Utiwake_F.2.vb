@@ -148,6 +148,8 @@ Partial Public Class Utiwake_F
             End If
 
             ZaiConboSet()
+            ' The remark starts empty, so the rates the price and 工量 previews show start at 1.
+            KakeSet()
 
             If sekisan.LogSetFlg Then
                 My.Application.Log.WriteEntry(Date.Now.ToString & " :  ZaiConboSet実行完了")

@@ -38,8 +38,6 @@ Partial Public Class Utiwake_F
                 ' written unless both the base value and the rate are non-zero.
                 If .Columns(colno).Name = "数量掛率" Or .Columns(colno).Name = "単価掛率" Then
                     JKak = 0
-                    SuuKake = 0
-                    TanKake = 0
                     If IsDBNull((.Item("原価単価", rowno).Value)) = False Then
                         ' Only this grid rounds prices explicitly. DataGridView2 relies on the
                         ' implicit conversion to Integer.
@@ -109,8 +107,6 @@ Partial Public Class Utiwake_F
 
                 If .Columns(colno).Name = "数量掛率" Or .Columns(colno).Name = "単価掛率" Then
                     JKak = 0
-                    SuuKake = 0
-                    TanKake = 0
                     If IsDBNull((.Item("原価単価", rowno).Value)) = False Then
                         GKak = (.Item("原価単価", rowno).Value)
                     End If

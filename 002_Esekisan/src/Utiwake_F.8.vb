@@ -395,9 +395,9 @@ Partial Public Class Utiwake_F
             adp1 = New OleDbDataAdapter(SQL, cn)
             adp1.Fill(ds1, "KeiMasTbl")
             dtb1 = ds1.Tables("KeiMasTbl")
-            ' This needs at least one row in KijyunTbl.
-            Dim ZatuGen As Integer = Kake(KijyunTbl.Rows(0)("原価労務単価"), AllKouSum, 1)
-            Dim ZatuTei As Integer = Kake(KijyunTbl.Rows(0)("提出労務単価"), AllKouSum, 1)
+            ' The labour unit prices are this estimate's, as ReadMdb and 基本計算設定 set them.
+            Dim ZatuGen As Integer = Kake(GenRoumuTanka, AllKouSum, 1)
+            Dim ZatuTei As Integer = Kake(TeiRoumuTanka, AllKouSum, 1)
             gentemp = ZaiGenSum
             teitemp = ZaiTeiSum
             For Each DGVR As DataGridViewRow In dgv1.Rows
@@ -410,8 +410,8 @@ Partial Public Class Utiwake_F
                     For Each drw As Object In dtb1.Rows
                         If drw("分類コード") = DGVR.Cells("分類コード").Value And drw("経費名") = DGVR.Cells("材料名").Value Then
                             calKouti = drw("計算基準")
-                            ' A uses the material totals, B the labour amount from the first
-                            ' KijyunTbl row times AllKouSum, and C and D the running totals. C and
+                            ' A uses the material totals, B the labour amount, this estimate's
+                            ' labour unit price times AllKouSum, and C and D the running totals. C and
                             ' D differ only in passing Keta or 1 to Kake. Any other basis leaves
                             ' the row's prices as they were.
                             Select Case calKouti
