@@ -543,6 +543,8 @@ Public Class BreakdownTests
                                                Dim k As DataGridView = Grid(u, True)
                                                Assert.Equal("20000 25000| 100| 3000", String.Join("|", {"C010A", "D010A", "Z010A"}.Select(Function(c) Cell(k, c, "原価単価") & " " & Cell(k, c, "提出単価"))))
                                                Assert.Equal(20000, Num(u.Label_KeiGen))
+                                               ' The expense lines are numbered after the material line added in this session.
+                                               Assert.Equal("2", Cell(k, "C010A", "材料番号"))
                                                Assert.Equal(28100, Num(u.Label_KeiTei))
                                                u.Button2.PerformClick()
                                            End Sub)

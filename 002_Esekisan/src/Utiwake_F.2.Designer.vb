@@ -495,7 +495,7 @@ Partial Class Utiwake_F
         Me.LbMojicnt1.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.LbMojicnt1.Location = New System.Drawing.Point(420, 8)
         Me.LbMojicnt1.Name = "LbMojicnt1"
-        Me.LbMojicnt1.Size = New System.Drawing.Size(39, 16)
+        Me.LbMojicnt1.Size = New System.Drawing.Size(39, 20)
         Me.LbMojicnt1.TabIndex = 25
         Me.LbMojicnt1.Text = "LbMojicnt1"
         Me.LbMojicnt1.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -1247,7 +1247,7 @@ Partial Class Utiwake_F
         Me.LbMojicnt2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.LbMojicnt2.Location = New System.Drawing.Point(237, 10)
         Me.LbMojicnt2.Name = "LbMojicnt2"
-        Me.LbMojicnt2.Size = New System.Drawing.Size(39, 16)
+        Me.LbMojicnt2.Size = New System.Drawing.Size(39, 20)
         Me.LbMojicnt2.TabIndex = 26
         Me.LbMojicnt2.Text = "LbMojicnt2"
         Me.LbMojicnt2.TextAlign = System.Drawing.ContentAlignment.MiddleRight

@@ -482,7 +482,7 @@ Partial Public Class Utiwake_F
         AutoCalcKei.Label3.Text = AllKouSum.ToString("#,0.00")
         ' Shows 0 when there are no material lines. Otherwise it shows the last row's number,
         ' which after ZaiNoSet equals the material row count.
-        If ZaiZeroFlg = True Then
+        If dgv1.Rows.Count = 0 Then
             AutoCalcKei.Label4.Text = 0
         Else
             lno = dgv1("材料番号", dgv1.Rows.Count - 1).Value
