@@ -118,9 +118,8 @@ Public Class AutoCalcKei
 
             '掛率が無限大（何かを割って０）の場合は１とする
             For Each row As DataGridViewRow In DataGridView1.Rows
-                If row.Cells("単価掛率").Value.ToString = "+∞" Then
+                If row.Cells("単価掛率").Value.ToString = Single.PositiveInfinity.ToString Then
                     row.Cells("単価掛率").Value = 1
-                    Exit Sub
                 End If
             Next
             AcCalcFlg = True
@@ -673,9 +672,9 @@ Public Class AutoCalcKei
                                                     MessageBoxIcon.Information) = Windows.Forms.DialogResult.Yes Then
                 For Each item As DataGridViewRow In grid.SelectedRows
                     If Not item.IsNewRow Then
-                        ' Removing a row from the bound grid removes it from ZaiKeiBsce. It is
-                        ' deleted from the database on OK.
-                        grid.Rows.Remove(item)
+                        ' Deleting the row's item removes it from ZaiKeiBsce. It is deleted from
+                        ' the database on OK.
+                        CType(item.DataBoundItem, DataRowView).Delete()
                     End If
                 Next
             End If

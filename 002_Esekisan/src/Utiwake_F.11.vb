@@ -86,6 +86,18 @@ Partial Public Class Utiwake_F
     End Sub
 
     ''' <summary>
+    ''' 工事内容を変更の10項目に、Chgzaimode 0-9 が使う備考の先頭10行の名前を出す。無い行の項目は出さない。
+    ''' </summary>
+    Private Sub ContextMenuStrip1_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
+        Dim Items() As ToolStripMenuItem = {ToolStripMenuItem101, ToolStripMenuItem102, ToolStripMenuItem103, ToolStripMenuItem104, ToolStripMenuItem105,
+                                            ToolStripMenuItem106, ToolStripMenuItem107, ToolStripMenuItem108, ToolStripMenuItem109, ToolStripMenuItem110}
+        For i As Integer = 0 To Items.Length - 1
+            Items(i).Available = i < BikouTbl.Rows.Count
+            If i < BikouTbl.Rows.Count Then Items(i).Text = BikouTbl.Rows(i)("備考").ToString
+        Next
+    End Sub
+
+    ''' <summary>
     ''' Accepts a rate from 0.2 to 5.0 inclusive for the selected rows. An empty reply, from Cancel
     ''' or a cleared box, leaves every row unchanged.
     ''' </summary>
@@ -284,6 +296,27 @@ Partial Public Class Utiwake_F
                                    Handles ZaiInCb12.KeyPress, ZaiInCb13.KeyPress, _
                                            KeiInCb22.KeyPress, KeiInCb23.KeyPress
         KeyInFlg = True
+    End Sub
+
+    ''' <summary>
+    ''' 名称と規格を合わせた文字数(全角1、半角0.5、基本計算設定の文字数と同じ数え方)を出す。グリッドの行と同じく
+    ''' LenB が ZaiMojiCnt を超えれば My.Settings.Col1 で示す。
+    ''' </summary>
+    Private Sub ZaiInCb12_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ZaiInCb12.KeyUp, ZaiInCb13.KeyUp
+        MojiCntSet(LbMojicnt1, ZaiInCb12.Text & ZaiInCb13.Text)
+    End Sub
+
+    Private Sub KeiInCb22_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles KeiInCb22.KeyUp, KeiInCb23.KeyUp
+        MojiCntSet(LbMojicnt2, KeiInCb22.Text & KeiInCb23.Text)
+    End Sub
+
+    Private Sub MojiCntSet(ByVal Lb As Label, ByVal Str As String)
+        Lb.Text = (LenB(Str) / 2).ToString("0.#")
+        If LenB(Str) > ZaiMojiCnt Then
+            Lb.BackColor = My.Settings.Col1
+        Else
+            Lb.BackColor = Color.Empty
+        End If
     End Sub
 
     '重複していた場合の処理
