@@ -23,48 +23,6 @@ Public Class BreakdownTests
         Return file
     End Function
 
-    Private Shared Sub Exec(ByVal file As String, ByVal sql As String)
-        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & file)
-            cn.Open()
-            Using cmd As New Mono.Data.Sqlite.SqliteCommand(sql, cn)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
-    ''' <summary>The main window on the file, with estimate T1 chosen.</summary>
-    Private Shared Function StartMain(ByVal file As String, Optional ByVal ini As String = "") As Main_F
-        Reset("[Main]" & vbLf & "DefFilePath=" & file & vbLf & ini)
-        Dim main As Main_F = Esekisan.My.MyProject.Forms.Main_F
-        main.Show()
-        WaitFor(Function() main.ToolStripStatusLabel1.Text.Contains("件数"), what:="the estimate list")
-        main.SetCode()
-        Assert.Equal("T1", sekisan.SekisanCode)
-        Return main
-    End Function
-
-    Private Shared Sub CloseMain(ByVal main As Main_F)
-        Answer(DialogResult.Yes)
-        main.Close()
-        WaitFor(Function() main.IsDisposed, what:="the main window to close")
-    End Sub
-
-    ''' <summary>
-    ''' Runs the steps on the next form of type T the program shows modally, posted to its message
-    ''' loop so that the dialogs the steps open are answered in turn. A failure closes the form and is
-    ''' kept for the test.
-    ''' </summary>
-    Private Shared Sub Steps(Of T As Form)(ByVal body As Action(Of T), ByVal failures As List(Of Exception))
-        OnForm(Of T)(Sub(f) f.BeginInvoke(New Action(Sub()
-                                                         Try
-                                                             body(f)
-                                                         Catch ex As Exception
-                                                             failures.Add(ex)
-                                                             If Not f.IsDisposed Then f.Close()
-                                                         End Try
-                                                     End Sub)))
-    End Sub
-
     ''' <summary>The next InputBox gets this text and OK.</summary>
     Private Shared Sub InputAnswer(ByVal text As String)
         OnForm(Of Form)(Sub(f)
@@ -81,11 +39,6 @@ Public Class BreakdownTests
                               Next
                               c.Button16.PerformClick()
                           End Sub)
-    End Sub
-
-    ''' <summary>Raises a control's event as the user's mouse or keyboard would (OnKeyDown, OnMouseUp, ...).</summary>
-    Private Shared Sub Raise(ByVal c As Control, ByVal method As String, ByVal e As EventArgs)
-        c.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, {e.GetType()}, Nothing).Invoke(c, {e})
     End Sub
 
     ''' <summary>
@@ -713,6 +666,27 @@ Public Class BreakdownTests
                          Esekisan.My.MySettings.Default.Col1 = saved
                          CloseMain(main)
                      End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The warning colour outlasts a run that saves the settings without reading it: a first start's
+    ''' default was written empty under Mono, so the next start had no colour.
+    ''' </summary>
+    <Fact>
+    Public Sub WarningColourOutlastsARunThatDoesNotReadIt()
+        ' A first start: no settings file yet (Mono keeps it in a folder named after the program)
+        Dim data As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
+        For Each company As String In System.IO.Directory.GetDirectories(data)
+            For Each folder As String In System.IO.Directory.GetDirectories(company, "Esekisan.Tests*")
+                System.IO.Directory.Delete(folder, True)
+            Next
+        Next
+        Dim settings As Esekisan.My.MySettings = Esekisan.My.MySettings.Default
+        settings.Reload()
+        Dim registered As Boolean = settings.RegSetFlg  ' the run reads another setting only
+        settings.Save()
+        settings.Reload()
+        Assert.Equal(System.Drawing.Color.Red, settings.Col1)
     End Sub
 
     ''' <summary>

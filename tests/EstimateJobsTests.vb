@@ -11,21 +11,6 @@ Public Class EstimateJobsTests
     ''' <summary>A failure inside steps run by Later, rethrown by the test.</summary>
     Private Failure As Exception
 
-    ''' <summary>
-    ''' The program started on the estimate file as a new user's first start does (the start test
-    ''' does the same), with its list shown.
-    ''' </summary>
-    Private Function StartMain(ByVal estimateFile As String) As Main_F
-        Reset("[Main]" & vbLf & "DefFilePath=" & estimateFile & vbLf)
-        Failure = Nothing
-        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(RegSetting.DefRegkey, False)
-        Esekisan.My.MySettings.Default.RegSetFlg = False
-        Dim main As Main_F = Esekisan.My.MyProject.Forms.Main_F
-        main.Show()
-        WaitFor(Function() main.ToolStripStatusLabel1.Text.Contains("件数"), what:="the estimate list")
-        Return main
-    End Function
-
     ''' <summary>Runs the steps on the started program, then closes it, also after a failed step.</summary>
     Private Sub WithMain(ByVal estimateFile As String, ByVal steps As Action(Of Main_F))
         Dim main As Main_F = StartMain(estimateFile)
@@ -33,11 +18,7 @@ Public Class EstimateJobsTests
             steps(main)
             If Failure IsNot Nothing Then Throw New Exception("A dialog step failed: " & Failure.Message, Failure)
         Finally
-            If Not main.IsDisposed Then
-                Answer(DialogResult.Yes)
-                main.Close()
-                WaitFor(Function() main.IsDisposed, what:="the window to close")
-            End If
+            CloseMain(main)
         End Try
     End Sub
 
@@ -57,18 +38,12 @@ Public Class EstimateJobsTests
     End Sub
 
     ''' <summary>
-    ''' Answers the next file dialog of this dialog component with the path. The component shows
-    ''' the same form each time, so the driver is first let see it closed.
+    ''' Answers the next file dialog with the path. A dialog component shows the same form each
+    ''' time, so the driver is first let see it closed.
     ''' </summary>
-    Private Sub ChooseFile(ByVal dialog As FileDialog, ByVal path As String)
+    Private Sub ChooseFile(ByVal path As String)
         Pump()
-        Dim formType As Type = GetType(CommonDialog).GetNestedType("DialogForm", BindingFlags.NonPublic)
-        Dim choose As Action(Of Form) = Sub(f) Later(f, Sub()
-                                                            Dim flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-                                                            CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = path
-                                                            CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
-                                                        End Sub)
-        GetType(ProgramDriver).GetMethod("OnForm").MakeGenericMethod(formType).Invoke(Nothing, New Object() {choose})
+        OnFileDialog(path)
     End Sub
 
     ''' <summary>Selects a row of the list as a click on it does.</summary>
@@ -76,17 +51,6 @@ Public Class EstimateJobsTests
         Dim row As DataGridViewRow = grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = code)
         grid.CurrentCell = row.Cells(0)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, New Object() {EventArgs.Empty})
-    End Sub
-
-    Private Sub Exec(ByVal estimateFile As String, ByVal ParamArray sql() As String)
-        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & estimateFile)
-            cn.Open()
-            For Each s As String In sql
-                Using cmd As New Mono.Data.Sqlite.SqliteCommand(s, cn)
-                    cmd.ExecuteNonQuery()
-                End Using
-            Next
-        End Using
     End Sub
 
     ''' <summary>An estimate with two work items (the second under the first), two lines and its own rates.</summary>
@@ -334,26 +298,26 @@ Public Class EstimateJobsTests
                          If System.IO.File.Exists(exported) Then System.IO.File.Delete(exported)
                          WithMain(estimateFile, Sub(main)
 
-                             ChooseFile(main.SaveFileDialog1, "/proc/esekisan-export.sdfc")
+                             ChooseFile("/proc/esekisan-export.sdfc")
                              main.見積ファイルへエクスポートToolStripMenuItem.PerformClick()
                              Assert.True(System.IO.File.Exists(estimateFile))
                              Assert.DoesNotContain(Messages, Function(m) m.EndsWith("保存しました"))
 
-                             ChooseFile(main.SaveFileDialog1, exported)
+                             ChooseFile(exported)
                              main.見積ファイルへエクスポートToolStripMenuItem.PerformClick()
                              Assert.Contains(Messages, Function(m) m.EndsWith("保存しました"))
 
-                             ChooseFile(main.OpenFileDialog1, exported)
+                             ChooseFile(exported)
                              main.ToolStripButton1.PerformClick()
                              Assert.Equal(exported, sekisan.DefFilePath)
                              Assert.Equal("X1", Codes(main))
                              Assert.Equal("1,600", Grid(main).Rows(0).Cells("原価合計").FormattedValue)
                              Assert.Equal(2, Count(exported, "工事項目マスタ", "X1"))
 
-                             ChooseFile(main.OpenFileDialog1, estimateFile)
+                             ChooseFile(estimateFile)
                              main.ToolStripButton1.PerformClick()
                              OnForm(Of SekiImp_F)(Sub(imp)
-                                                      ChooseFile(imp.OpenFileDialog1, exported)
+                                                      ChooseFile(exported)
                                                       OnForm(Of NewKenmei)(Sub(k)
                                                                                k.TextBox1.Text = "X2"
                                                                                k.OK_Button.PerformClick()

@@ -72,8 +72,7 @@ Public Class ExcelJobsTests
         UiThread.Run(Sub()
                          Dim estimateFile As String = NewEstimate("excel-refuse")
                          Dim dir As String = Path.GetDirectoryName(estimateFile)
-                         Reset("[Main]" & vbLf & "DefFilePath=" & estimateFile & vbLf)
-                         Dim main As Main_F = StartMain()
+                         Dim main As Main_F = StartMain(estimateFile)
                          Try
                              Dim saved As String = Path.Combine(dir, "refused-out")
 
@@ -109,8 +108,7 @@ Public Class ExcelJobsTests
         UiThread.Run(Sub()
                          Dim estimateFile As String = NewEstimate("excel-import")
                          Dim template As String = NewTemplate(estimateFile, ".xls")
-                         Reset("[Main]" & vbLf & "DefFilePath=" & estimateFile & vbLf & "[ExcelExp]" & vbLf & "ExcelTmplateFile=" & template & vbLf)
-                         Dim main As Main_F = StartMain()
+                         Dim main As Main_F = StartMain(estimateFile, "[ExcelExp]" & vbLf & "ExcelTmplateFile=" & template & vbLf)
                          Try
                              Dim saved As String = Path.Combine(Path.GetDirectoryName(estimateFile), "import-in")
                              Export(main, saved, True)
@@ -162,19 +160,6 @@ Public Class ExcelJobsTests
         Return template
     End Function
 
-    Private Function StartMain() As Main_F
-        Dim main As Main_F = Esekisan.My.MyProject.Forms.Main_F
-        main.Show()
-        WaitFor(Function() main.ToolStripStatusLabel1.Text.Contains("件数"), what:="the estimate list")
-        Return main
-    End Function
-
-    Private Sub CloseMain(main As Main_F)
-        Answer(DialogResult.Yes)
-        main.Close()
-        WaitFor(Function() main.IsDisposed, what:="the window to close")
-    End Sub
-
     ' Selects an estimate in the list as a click on its row does.
     Private Sub Choose(main As Main_F, code As String)
         Dim list As DataGridView = Find(Of DataGridView)(main, "DataGridView1")
@@ -194,21 +179,6 @@ Public Class ExcelJobsTests
                                                            End Sub))
                               End Sub)
         main.エクセルへ出力ToolStripMenuItem.PerformClick()
-    End Sub
-
-    ''' <summary>
-    ''' Answers the next open or save dialog as a user does: the path typed into its file name box,
-    ''' then its Open or Save button. (Mono's dialog form is an internal type, reached by reflection.)
-    ''' </summary>
-    Private Sub OnFileDialog(filePath As String)
-        Dim flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
-        Dim formType As Type = GetType(CommonDialog).GetNestedType("DialogForm", BindingFlags.NonPublic)
-        Dim typeIn As Action(Of Form) = Sub(f)
-                                            Dim dialog As Object = formType.GetField("owner", flags).GetValue(f)
-                                            CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = filePath
-                                            CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
-                                        End Sub
-        GetType(ProgramDriver).GetMethod("OnForm").MakeGenericMethod(formType).Invoke(Nothing, New Object() {typeIn})
     End Sub
 
     Private Function Cell(sheet As ISheet, address As String) As Object

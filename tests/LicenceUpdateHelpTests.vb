@@ -59,13 +59,6 @@ Public Class LicenceUpdateHelpTests
         Return main
     End Function
 
-    Private Shared Sub CloseMain(ByVal main As Main_F)
-        If main.IsDisposed Then Exit Sub
-        Answer(DialogResult.Yes)
-        main.Close()
-        WaitFor(Function() main.IsDisposed, what:="the main window to close")
-    End Sub
-
     ''' <summary>
     ''' Encrypts as `openssl enc -aes-256-cbc -pbkdf2 -iter 10000 -md sha256 -salt -pass pass:Esekisan`
     ''' does: the format of the vendor's files that DecryptFile reads.

@@ -10,14 +10,7 @@ Public Class MainWindowTests
     Public Sub StartListsTheLastFileAndCloseSavesTheWindow()
         UiThread.Run(Sub()
                          Dim estimateFile As String = NewEstimateFile("start")
-                         Reset("[Main]" & vbLf & "DefFilePath=" & estimateFile & vbLf)
-                         Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(RegSetting.DefRegkey, False)
-                         webmodule.regkey = Nothing  ' as a new start finds it: webmodule opens the key once per process
-                         Esekisan.My.MySettings.Default.RegSetFlg = False
-
-                         Dim main As Main_F = Esekisan.My.MyProject.Forms.Main_F
-                         main.Show()
-                         WaitFor(Function() main.ToolStripStatusLabel1.Text.Contains("件数"), what:="the estimate list")
+                         Dim main As Main_F = StartMain(estimateFile)
                          Assert.Equal(estimateFile, sekisan.DefFilePath)
                          RegSetting.Settings.LoadFromRegistry()
                          Assert.Equal(Date.Today.AddMonths(3), RegSetting.Settings.Instance.Kdate)

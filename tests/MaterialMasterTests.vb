@@ -57,15 +57,6 @@ Public Class MaterialMasterTests
         Return target
     End Function
 
-    Private Shared Sub Exec(ByVal file As String, ByVal sql As String)
-        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & file)
-            cn.Open()
-            Using cmd As New Mono.Data.Sqlite.SqliteCommand(sql, cn)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
     ''' <summary>An estimate file holding estimate E1 (its rates copied from the default row) with work item 1.</summary>
     Private Shared Function EstimateFile(ByVal name As String) As String
         Dim file As String = NewEstimateFile(name)
@@ -75,32 +66,6 @@ Public Class MaterialMasterTests
         Exec(file, "INSERT INTO 工事項目マスタ (工事項目コード, Node, 見積コード, 工事項目, 工事項目順番, 完了Chk, 数量, 単位) VALUES (1, '\', 'E1', '幹線', 1, 0, 1, '式')")
         Return file
     End Function
-
-    Private Shared Function StartMain(ByVal file As String, Optional ByVal ini As String = "") As Main_F
-        Reset("[Main]" & vbLf & "DefFilePath=" & file & vbLf & ini)
-        Dim main As Main_F = Esekisan.My.MyProject.Forms.Main_F
-        main.Show()
-        WaitFor(Function() main.ToolStripStatusLabel1.Text.Contains("件数"), what:="the estimate list")
-        Return main
-    End Function
-
-    Private Shared Sub CloseMain(ByVal main As Main_F)
-        Answer(DialogResult.Yes)
-        main.Close()
-        WaitFor(Function() main.IsDisposed, what:="the main window to close")
-    End Sub
-
-    ''' <summary>Runs the steps on a dialog once it is shown, posted to its own message loop.</summary>
-    Private Shared Sub Steps(Of T As Form)(ByVal body As Action(Of T), ByVal failures As List(Of Exception))
-        OnForm(Of T)(Sub(f) f.BeginInvoke(New Action(Sub()
-                                                         Try
-                                                             body(f)
-                                                         Catch ex As Exception
-                                                             failures.Add(ex)
-                                                             If Not f.IsDisposed Then f.Close()
-                                                         End Try
-                                                     End Sub)))
-    End Sub
 
     ''' <summary>Opens the breakdown of work item 1 (内訳, the item, 内訳を開く) and runs the steps in it.</summary>
     Private Shared Sub InBreakdown(ByVal main As Main_F, ByVal body As Action(Of Utiwake_F))
@@ -133,11 +98,6 @@ Public Class MaterialMasterTests
         Dim data As New DataObject(DataFormats.FileDrop, New String() {file})
         GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(target,
             New Object() {New DragEventArgs(data, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
-    End Sub
-
-    ''' <summary>Raises a protected event method of a control (a key or a click the user gives it).</summary>
-    Private Shared Sub Raise(ByVal target As Control, ByVal method As String, ByVal args As EventArgs)
-        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {args.GetType()}, Nothing).Invoke(target, New Object() {args})
     End Sub
 
     ''' <summary>A click on a grid cell: the press, then the cell click.</summary>

@@ -110,6 +110,78 @@ Public Module ProgramDriver
         Seen.RemoveWhere(Function(f) f.IsDisposed OrElse Not f.Visible)
     End Sub
 
+    ''' <summary>
+    ''' The main window as a new user's first start finds it (no trial yet: it begins), with its list
+    ''' shown and the current estimate chosen. Given an estimate file, the INI names it first (Reset).
+    ''' </summary>
+    Public Function StartMain(Optional ByVal estimateFile As String = Nothing, Optional ByVal iniText As String = "") As Main_F
+        If estimateFile IsNot Nothing Then Reset("[Main]" & vbLf & "DefFilePath=" & estimateFile & vbLf & iniText)
+        Microsoft.Win32.Registry.CurrentUser.DeleteSubKeyTree(RegSetting.DefRegkey, False)
+        webmodule.regkey = Nothing  ' webmodule opens the key once per process
+        Esekisan.My.MySettings.Default.RegSetFlg = False
+        Dim main As Main_F = Esekisan.My.MyProject.Forms.Main_F
+        main.Show()
+        WaitFor(Function() main.ToolStripStatusLabel1.Text.Contains("件数"), what:="the estimate list")
+        main.SetCode()
+        Return main
+    End Function
+
+    ''' <summary>Closes the main window, answering Yes to its question, unless it has closed.</summary>
+    Public Sub CloseMain(ByVal main As Main_F)
+        If main.IsDisposed Then Exit Sub
+        Answer(DialogResult.Yes)
+        main.Close()
+        WaitFor(Function() main.IsDisposed, what:="the main window to close")
+    End Sub
+
+    ''' <summary>
+    ''' Runs the steps on the next form of type T the program shows modally, posted to its message
+    ''' loop so that the dialogs the steps open are answered in turn. A failure closes the form and is
+    ''' kept for the test.
+    ''' </summary>
+    Public Sub Steps(Of T As Form)(ByVal body As Action(Of T), ByVal failures As List(Of Exception))
+        OnForm(Of T)(Sub(f) f.BeginInvoke(New Action(Sub()
+                                                         Try
+                                                             body(f)
+                                                         Catch ex As Exception
+                                                             failures.Add(ex)
+                                                             If Not f.IsDisposed Then f.Close()
+                                                         End Try
+                                                     End Sub)))
+    End Sub
+
+    ''' <summary>
+    ''' Answers the next open or save dialog as a user does: the path typed into its file name box,
+    ''' then its Open or Save button. (Mono's dialog form is an internal type, reached by reflection.)
+    ''' </summary>
+    Public Sub OnFileDialog(ByVal filePath As String)
+        Dim flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim formType As Type = GetType(CommonDialog).GetNestedType("DialogForm", BindingFlags.NonPublic)
+        Dim typeIn As Action(Of Form) = Sub(f)
+                                            Dim dialog As Object = formType.GetField("owner", flags).GetValue(f)
+                                            CType(GetType(FileDialog).GetField("fileNameComboBox", flags).GetValue(dialog), ComboBox).Text = filePath
+                                            CType(GetType(FileDialog).GetField("openSaveButton", flags).GetValue(dialog), Button).PerformClick()
+                                        End Sub
+        GetType(ProgramDriver).GetMethod("OnForm").MakeGenericMethod(formType).Invoke(Nothing, New Object() {typeIn})
+    End Sub
+
+    ''' <summary>Raises a control's event as the user's mouse or keyboard would (OnKeyDown, OnMouseUp, ...).</summary>
+    Public Sub Raise(ByVal target As Control, ByVal method As String, ByVal args As EventArgs)
+        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {args.GetType()}, Nothing).Invoke(target, New Object() {args})
+    End Sub
+
+    ''' <summary>Runs SQL statements on an estimate file, as a step of making the file a test starts on.</summary>
+    Public Sub Exec(ByVal estimateFile As String, ByVal ParamArray sql() As String)
+        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & estimateFile)
+            cn.Open()
+            For Each statement As String In sql
+                Using cmd As New Mono.Data.Sqlite.SqliteCommand(statement, cn)
+                    cmd.ExecuteNonQuery()
+                End Using
+            Next
+        End Using
+    End Sub
+
     ''' <summary>Finds a control by name, also one the form keeps Protected or Private.</summary>
     Public Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
         Return CType(parent.Controls.Find(name, True).Single(), T)

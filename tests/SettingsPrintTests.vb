@@ -485,20 +485,6 @@ Public Class SettingsPrintTests
         Return opened
     End Function
 
-    Private Function StartMain() As Main_F
-        Dim main As Main_F = Esekisan.My.MyProject.Forms.Main_F
-        main.Show()
-        WaitFor(Function() main.ToolStripStatusLabel1.Text.Contains("件数"), what:="the estimate list")
-        main.SetCode()
-        Return main
-    End Function
-
-    Private Sub CloseMain(main As Main_F)
-        Answer(DialogResult.Yes)
-        main.Close()
-        WaitFor(Function() main.IsDisposed, what:="the window to close")
-    End Sub
-
     ' The settings window: the action, then 閉じる.
     Private Sub OnSettings(action As Action(Of Setting_F))
         OnForm(Of Setting_F)(Sub(f) f.BeginInvoke(New Action(Sub()
