@@ -20,7 +20,7 @@ Public Class NewKenmei
                 MonthCalendar1.SetDate(CType(TextBox1.DataBindings(0).DataSource, BindingSource).Current("月日"))
             End If
 
-            ComboSet()
+            ComboSet(ComboBox1, ComboBox2)
         Catch ex As Exception
             sekisan.ErrMsg(ex.Message, ex.StackTrace, ex.TargetSite.ToString)
         End Try
@@ -83,9 +83,9 @@ Public Class NewKenmei
 
     ''' <summary>
     ''' Lists the 提出先 and 担当者 of the estimates in the open estimate file, so that earlier ones
-    ''' can be chosen again.
+    ''' can be chosen again (KenEditDlg lists them too).
     ''' </summary>
-    Private Sub ComboSet()
+    Friend Shared Sub ComboSet(ByVal teisyutu As ComboBox, ByVal tantou As ComboBox)
         Dim cn As New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & sekisan.DefFilePath &
                                             ";Jet OLEDB:Database Password=" & File.DbPassword & ";")
         Dim adp1 As New OleDb.OleDbDataAdapter("SELECT DISTINCT 提出先 FROM 見積マスタ ORDER BY 提出先", cn)
@@ -96,13 +96,13 @@ Public Class NewKenmei
         adp2.Fill(ds, "TantouTbl")
         cn.Dispose()
 
-        ComboBox1.Items.Clear()
-        ComboBox2.Items.Clear()
+        teisyutu.Items.Clear()
+        tantou.Items.Clear()
         For Each Row As DataRow In ds.Tables("TeisyutuTbl").Rows
-            If Not IsDBNull(Row(0)) AndAlso Row(0) <> "" Then ComboBox1.Items.Add(Row(0))
+            If Not IsDBNull(Row(0)) AndAlso Row(0) <> "" Then teisyutu.Items.Add(Row(0))
         Next
         For Each Row As DataRow In ds.Tables("TantouTbl").Rows
-            If Not IsDBNull(Row(0)) AndAlso Row(0) <> "" Then ComboBox2.Items.Add(Row(0))
+            If Not IsDBNull(Row(0)) AndAlso Row(0) <> "" Then tantou.Items.Add(Row(0))
         Next
     End Sub
 
