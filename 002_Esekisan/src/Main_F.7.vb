@@ -292,47 +292,7 @@ Partial Public Class Main_F
 
                     End If
 
-                    DefFilePath = fileName(0).ToString
-
-                    Dset.Clear()
-                    INI.WriteINI("Main", "DefFilePath", DefFilePath)
-                    ToolStripButton1.Enabled = True
-                    ToolStripButton2.Enabled = True
-                    ToolStripButton3.Enabled = True
-
-                    ToolStripButton5.Enabled = True
-                    ToolStripButton7.Enabled = True
-                    ToolStripButton8.Enabled = True
-                    ToolStripDropDownButton1.Enabled = True
-
-                    Button1.Enabled = True
-                    Button2.Enabled = True
-                    Button3.Enabled = True
-                    Button4.Enabled = True
-
-                    ReadMdb()
-
-                    ' A master already in use is checked again against the new estimate's
-                    ' categories. If they differ, MasterFileChkFlg is cleared and the master
-                    ' cannot be used.
-                    If MasterFileName <> Nothing Then
-                        If File.BunChk() Then
-                            MasterFileChkFlg = True
-                        Else
-                            MasterFileChkFlg = False
-                            MsgBox("現在設定してある材料マスタと分類名或いは分類コードが一致しないため" & vbNewLine & "材料マスタは利用できません")
-
-                        End If
-                    End If
-                    'パスがあれば使用中、材料持ち
-                    ZaiInputView.RowFilter = Nothing
-                    ' RowFilter is cleared first so Count includes every row, not only the
-                    ' filtered ones.
-                    If ZaiInputView.Count <> 0 Then
-
-                        ZairyoInputTbl.Clear()
-                        ZaiInputFilePath = ""
-                    End If
+                    EstimateFileSet(fileName(0).ToString)
 
 
                 End If

@@ -289,7 +289,7 @@ Partial Public Class Main_F
     End Sub
 
     ''' <summary>
-    ''' 他の見積ファイルを開く。開いたあとの処理は一覧にドロップしたときと同じ。
+    ''' 他の見積ファイルを開く。開いたあとの処理は一覧にドロップしたときと同じ（EstimateFileSet）。
     ''' 旧積算ファイル（*.dsh）は同じ名前の見積ファイル（*.sdfc）に変換してから開く。
     ''' </summary>
     Private Sub FileOpen()
@@ -325,7 +325,15 @@ Partial Public Class Main_F
             Exit Sub
         End If
 
-        DefFilePath = OpenPath
+        EstimateFileSet(OpenPath)
+    End Sub
+
+    ''' <summary>
+    ''' 見積ファイルを開いたあとの処理（ファイルを開くと一覧へのドロップで共通）。一覧を読み直し、
+    ''' 使用中の材料マスタを新しいファイルの分類と照合し、他の見積から入力する材料を捨てる。
+    ''' </summary>
+    Private Sub EstimateFileSet(ByVal Path As String)
+        DefFilePath = Path
 
         Dset.Clear()
         INI.WriteINI("Main", "DefFilePath", DefFilePath)
@@ -344,6 +352,28 @@ Partial Public Class Main_F
         Button4.Enabled = True
 
         ReadMdb()
+
+        ' A master already in use is checked again against the new estimate's
+        ' categories. If they differ, MasterFileChkFlg is cleared and the master
+        ' cannot be used.
+        If MasterFileName <> Nothing Then
+            If File.BunChk() Then
+                MasterFileChkFlg = True
+            Else
+                MasterFileChkFlg = False
+                MsgBox("現在設定してある材料マスタと分類名或いは分類コードが一致しないため" & vbNewLine & "材料マスタは利用できません")
+
+            End If
+        End If
+        'パスがあれば使用中、材料持ち
+        ZaiInputView.RowFilter = Nothing
+        ' RowFilter is cleared first so Count includes every row, not only the
+        ' filtered ones.
+        If ZaiInputView.Count <> 0 Then
+
+            ZairyoInputTbl.Clear()
+            ZaiInputFilePath = ""
+        End If
     End Sub
 
 End Class
