@@ -268,13 +268,8 @@ Public Class MaterialMasterTests
         UiThread.Run(Sub()
                          Dim file As String = EstimateFile("menus")
                          Dim book As String = MasterBook("menus", file)
-                         Dim bin As String = Path.Combine(Path.GetDirectoryName(file), "bin")
-                         Dim opened As String = Path.Combine(bin, "opened.txt")
-                         Directory.CreateDirectory(bin)
-                         System.IO.File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > """ & opened & """" & vbLf)
-                         Process.Start("chmod", "+x """ & Path.Combine(bin, "xdg-open") & """").WaitForExit()
-                         Dim searchPath As String = Environment.GetEnvironmentVariable("PATH")
-                         Environment.SetEnvironmentVariable("PATH", bin & ":" & searchPath)
+                         Dim searchPath As String = Nothing
+                         Dim opened As String = FakeOpener(Path.GetDirectoryName(file), "menus", searchPath)
                          Dim main As Main_F = StartMain(file, "[ZaiMaster]" & vbLf & "MasFileName=" & book & vbLf)
                          Try
                              InBreakdown(main, Sub(u) InMaterialEntry(u, Sub(z)

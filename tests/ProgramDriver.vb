@@ -182,6 +182,21 @@ Public Module ProgramDriver
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The desktop's opener for a test: a script named xdg-open in a folder of its own, put first on
+    ''' the PATH, that writes what it was given to the file whose path it returns. oldPath gets the
+    ''' PATH to put back.
+    ''' </summary>
+    Public Function FakeOpener(ByVal dir As String, ByVal name As String, ByRef oldPath As String) As String
+        Dim bin As String = Directory.CreateDirectory(Path.Combine(dir, name & "-bin")).FullName
+        Dim opened As String = Path.Combine(bin, "opened.txt")
+        System.IO.File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > '" & opened & "'" & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(bin, "xdg-open")).WaitForExit()
+        oldPath = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", bin & ":" & oldPath)
+        Return opened
+    End Function
+
     ''' <summary>Finds a control by name, also one the form keeps Protected or Private.</summary>
     Public Function Find(Of T As Control)(ByVal parent As Control, ByVal name As String) As T
         Return CType(parent.Controls.Find(name, True).Single(), T)

@@ -472,19 +472,6 @@ Public Class SettingsPrintTests
         System.IO.File.WriteAllText(Path.Combine(ProgramDir, "Office.ini"), text, System.Text.Encoding.GetEncoding("shift_jis"))
     End Sub
 
-    ' The desktop's opener for a test: a script named xdg-open in a folder of its own, put first on
-    ' the PATH, that writes what it was given to the file whose path it returns. oldPath gets the
-    ' PATH to put back.
-    Private Function FakeOpener(dir As String, name As String, ByRef oldPath As String) As String
-        Dim bin As String = Directory.CreateDirectory(Path.Combine(dir, name & "-bin")).FullName
-        Dim opened As String = Path.Combine(bin, "opened.txt")
-        System.IO.File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > '" & opened & "'" & vbLf)
-        Process.Start("chmod", "+x " & Path.Combine(bin, "xdg-open")).WaitForExit()
-        oldPath = Environment.GetEnvironmentVariable("PATH")
-        Environment.SetEnvironmentVariable("PATH", bin & ":" & oldPath)
-        Return opened
-    End Function
-
     ' The settings window: the action, then 閉じる.
     Private Sub OnSettings(action As Action(Of Setting_F))
         OnForm(Of Setting_F)(Sub(f) f.BeginInvoke(New Action(Sub()

@@ -165,6 +165,17 @@ Module File
     End Function
 
     ''' <summary>
+    ''' Mono 6.8 cannot shell-open a document or folder by its name (Win32Exception), so on Linux the
+    ''' start info is turned into the desktop's xdg-open given it.
+    ''' </summary>
+    Public Sub XdgOpenSet(ByVal Info As ProcessStartInfo)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Info.Arguments = """" & Info.FileName & """"
+            Info.FileName = "xdg-open"
+        End If
+    End Sub
+
+    ''' <summary>
     ''' ファイル存在チェック
     ''' </summary>
     ''' <param name="StrPath">ファイルパス</param>

@@ -38,8 +38,9 @@ Public Class FilePath
 
         If PathExist(str) Then
             If ListBox1.SelectedIndex >= 0 Then
-                ' Mono 6.8はフォルダをシェルで開けない(Win32Exception)ので、Linuxではxdg-openに開かせる
-                If Environment.OSVersion.Platform = PlatformID.Unix Then System.Diagnostics.Process.Start("xdg-open", """" & str & """") Else System.Diagnostics.Process.Start(str)
+                Dim Info As New ProcessStartInfo(str)
+                File.XdgOpenSet(Info)
+                System.Diagnostics.Process.Start(Info)
                 ' The form closes only after the folder has been opened.
                 If CheckBox1.Checked Then
                     Me.Close()

@@ -431,8 +431,7 @@ Public Class Setting_F
         Dim hProcess As New Process()
         ' 開くファイルを指定する。
         hProcess.StartInfo.FileName = MasFileName
-        ' Mono 6.8 cannot shell-open a document by its name, so the desktop's xdg-open is given it.
-        If Environment.OSVersion.Platform = PlatformID.Unix Then hProcess.StartInfo.Arguments = """" & MasFileName & """" : hProcess.StartInfo.FileName = "xdg-open"
+        File.XdgOpenSet(hProcess.StartInfo)
         Try
             ' プロセスを開始する。
             hProcess.Start()

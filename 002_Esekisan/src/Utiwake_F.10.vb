@@ -644,8 +644,7 @@ L1:
             ' Starting the file by name opens it with the program registered for .xls or .xlsx.
             ' All errors, including a missing association, are dropped with no message.
             myApp.StartInfo.FileName = fileName
-            ' Mono 6.8 cannot shell-open a document by its name, so the desktop's xdg-open is given it.
-            If Environment.OSVersion.Platform = PlatformID.Unix Then myApp.StartInfo.Arguments = """" & fileName & """" : myApp.StartInfo.FileName = "xdg-open"
+            File.XdgOpenSet(myApp.StartInfo)
             myApp.Start()
 
         Catch ex As System.ComponentModel.Win32Exception

@@ -78,8 +78,7 @@ Partial Public Class Zaimas_f
             ' its extension.
             p = New System.Diagnostics.Process()
             p.StartInfo.FileName = Fname
-            ' Mono 6.8 cannot shell-open a document by its name, so the desktop's xdg-open is given it.
-            If Environment.OSVersion.Platform = PlatformID.Unix Then p.StartInfo.Arguments = """" & Fname & """" : p.StartInfo.FileName = "xdg-open"
+            File.XdgOpenSet(p.StartInfo)
             p.Start()
         Catch Win32Ex As System.ComponentModel.Win32Exception
             ' Excelファイルに関連付けされているアプリケーションが無い場合
