@@ -189,9 +189,7 @@ Public Class Printprev
                     Else
                         PrintPreviewControl1.Document.DocumentName = "「見積書_" + sekisan.SekisanCode + "」" + sekisan.SekisanName
                     End If
-                    ' Monoのプレビューは文書の印刷先をプレビューにしたままにするので、紙に出す間だけ通常の印刷先にする
-                    PrintPreviewControl1.Document.PrintController = New PrintControllerWithStatusDialog(New StandardPrintController)
-                    PrintPreviewControl1.Document.Print()
+                    PaperPrint()
                     ' The range is reset after Print, and again in the catch block, so a failed or
                     ' later print starts from all pages instead of a stale range.
                     StartPage = 0
@@ -203,8 +201,6 @@ Public Class Printprev
             StartPage = 0
             EndPage = 0
             PrintDialog1.Dispose()
-        Finally
-            PrintPreviewControl1.Document = PrintPreviewControl1.Document     'プレビューの印刷先に戻す
         End Try
 
     End Sub
@@ -231,14 +227,10 @@ Public Class Printprev
             Else
                 sekisan.PicPrintFlg = False
             End If
-            ' Monoのプレビューは文書の印刷先をプレビューにしたままにするので、紙に出す間だけ通常の印刷先にする
-            PrintPreviewControl1.Document.PrintController = New PrintControllerWithStatusDialog(New StandardPrintController)
-            PrintPreviewControl1.Document.Print()
+            PaperPrint()
         Catch ex As Exception
             MsgBox("処理が中断されました", MsgBoxStyle.Information, )
             PrintDialog1.Dispose()
-        Finally
-            PrintPreviewControl1.Document = PrintPreviewControl1.Document     'プレビューの印刷先に戻す
         End Try
     End Sub
 
@@ -261,9 +253,7 @@ Public Class Printprev
             Else
                 sekisan.PicPrintFlg = False
             End If
-            ' Monoのプレビューは文書の印刷先をプレビューにしたままにするので、紙に出す間だけ通常の印刷先にする
-            PrintPreviewControl1.Document.PrintController = New PrintControllerWithStatusDialog(New StandardPrintController)
-            PrintPreviewControl1.Document.Print()
+            PaperPrint()
             StartPage = 0
             EndPage = 0
         Catch ex As Exception
@@ -271,8 +261,19 @@ Public Class Printprev
             StartPage = 0
             EndPage = 0
             PrintDialog1.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' 紙に印刷する。Monoのプレビューは文書の印刷先をプレビューにしたままにするので、紙に出す間だけ
+    ''' 通常の印刷先にし、終われば文書を渡し直してプレビューの印刷先に戻す。
+    ''' </summary>
+    Private Sub PaperPrint()
+        Try
+            PrintPreviewControl1.Document.PrintController = New PrintControllerWithStatusDialog(New StandardPrintController)
+            PrintPreviewControl1.Document.Print()
         Finally
-            PrintPreviewControl1.Document = PrintPreviewControl1.Document     'プレビューの印刷先に戻す
+            PrintPreviewControl1.Document = PrintPreviewControl1.Document
         End Try
     End Sub
 
