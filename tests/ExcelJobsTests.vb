@@ -140,12 +140,7 @@ Public Class ExcelJobsTests
 
     Private Function NewEstimate(name As String) As String
         Dim estimateFile As String = NewEstimateFile(name)
-        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & estimateFile)
-            cn.Open()
-            Using cmd As New Mono.Data.Sqlite.SqliteCommand(EstimateSql, cn)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
+        Exec(estimateFile, EstimateSql)
         Return estimateFile
     End Function
 

@@ -377,14 +377,7 @@ Public Class SettingsPrintTests
                              Draw(prt, p, True).Dispose()
                          Next
 
-                         Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & estimateFile)
-                             cn.Open()
-                             For n As Integer = 3 To 32
-                                 Using cmd As New Mono.Data.Sqlite.SqliteCommand("INSERT INTO 材料集計表 (見積コード, 工事項目コード, 材料番号, 分類コード, 材料名, 提出数量, 提出単価) VALUES ('P001', 2, " & n & ", 'A001', '端子', 1, 100)", cn)
-                                     cmd.ExecuteNonQuery()
-                                 End Using
-                             Next
-                         End Using
+                         Exec(estimateFile, Enumerable.Range(3, 30).Select(Function(n) "INSERT INTO 材料集計表 (見積コード, 工事項目コード, 材料番号, 分類コード, 材料名, 提出数量, 提出単価) VALUES ('P001', 2, " & n & ", 'A001', '端子', 1, 100)").ToArray())
                          prt = Pages(estimateFile)
                          Assert.Equal(5, sekisan.Page)
                          Assert.Equal(366200L, prt.Total())
@@ -456,12 +449,7 @@ Public Class SettingsPrintTests
     ' A new estimate file with P001, the program's INI naming it and the given office INI.
     Private Function Start(name As String, office As String) As String
         Dim estimateFile As String = NewEstimateFile(name)
-        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & estimateFile)
-            cn.Open()
-            Using cmd As New Mono.Data.Sqlite.SqliteCommand(EstimateSql, cn)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
+        Exec(estimateFile, EstimateSql)
         Reset("[Main]" & vbLf & "DefFilePath=" & estimateFile & vbLf)
         sekisan.Zei = 0.1F
         WriteOffice(office)
