@@ -225,6 +225,52 @@ Public Class EstimateJobsTests
     End Sub
 
     ''' <summary>
+    ''' The estimate the window acts on (the label, the status bar, SekisanCode) is the highlighted
+    ''' row after a sort, a filter that hides it, an edit and a copy (the copy, with the new count).
+    ''' </summary>
+    <Fact>
+    Public Sub SelectedEstimateFollowsTheHighlightedRow()
+        UiThread.Run(Sub()
+                         Dim estimateFile As String = NewEstimateFile("select")
+                         AddEstimate(estimateFile, "A1", "2024-01-10", 0)
+                         AddEstimate(estimateFile, "A2", "2024-02-10", 1)
+                         AddEstimate(estimateFile, "A3", "2024-03-10", 0)
+                         WithMain(estimateFile, Sub(main)
+                             Dim acted As Action(Of String) = Sub(code)
+                                                                  Assert.Equal(code, CStr(Grid(main).CurrentRow.Cells(0).Value))
+                                                                  Assert.Equal(code, CStr(Grid(main).SelectedRows(0).Cells(0).Value))
+                                                                  Assert.Equal({code, code, "件名【 件名" & code & " 】"}, {main.L_Code.Text, sekisan.SekisanCode, main.ToolStripStatusLabel2.Text})
+                                                              End Sub
+
+                             main.RadioButton4.PerformClick()
+                             main.RadioButton2.PerformClick()
+                             ClickRow(Grid(main), "A1")
+                             main.RadioButton1.PerformClick()
+                             acted(CStr(Grid(main).Rows(2).Cells(0).Value))
+                             ClickRow(Grid(main), "A1")
+                             main.CheckBox1.Checked = True
+                             acted("A2")
+                             main.CheckBox1.Checked = False
+
+                             ClickRow(Grid(main), "A3")
+                             OnForm(Of KenEditDlg)(Sub(d) d.OK_Button.PerformClick())
+                             main.Button2.PerformClick()
+                             acted("A3")
+
+                             main.RadioButton3.PerformClick()
+                             OnForm(Of NewKenmei)(Sub(d)
+                                                      d.TextBox1.Text = "A4"
+                                                      d.TextBox2.Text = "件名A4"
+                                                      d.OK_Button.PerformClick()
+                                                  End Sub)
+                             main.ToolStripButton3.PerformClick()
+                             acted("A4")
+                             Assert.Contains("4 件", main.ToolStripStatusLabel1.Text)
+                                                End Sub)
+                     End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Dropping a file on the list opens it: one of data version 2.1 is upgraded to 2.2 (a rates
     ''' row for each estimate) and listed; a text file named .sdfc is refused and the open file stays.
     ''' </summary>

@@ -235,9 +235,9 @@ Partial Public Class Main_F
 
     End Sub
     Sub SetCode() '内訳書用見積コード・件名セット
-        ' With an empty estimate table there is no Current row to read, so the selected code, name
-        ' and labels are cleared instead.
-        If KenZeroFlg Then
+        ' With an empty estimate table, or a filter that shows no row, there is no Current row to
+        ' read, so the selected code, name and labels are cleared instead.
+        If KenZeroFlg OrElse BSource.Count = 0 Then
 
             ToolStripStatusLabel2.Text = Nothing
             SekisanCode = Nothing

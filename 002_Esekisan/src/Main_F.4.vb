@@ -382,6 +382,7 @@ Partial Public Class Main_F
             KenDAdp.Update(Dset, "KenTbl")
             KenTbl.Clear()
             KenDAdp.Fill(Dset, "KenTbl")
+            BSource.Position = RCO
 
             ' Totals are recalculated only when KInChgFlg is set.
             If sekisan.KInChgFlg Then
@@ -393,7 +394,7 @@ Partial Public Class Main_F
         End If
         SetCode()
 
-        ' RCO is taken before the refill so the same grid row is selected again afterwards.
+        ' RCO is taken before the refill so the same row is current (SetCode above) and selected again.
         DataGridView1.Rows(RCO).Selected = True
         KenEditDlg.Dispose()
     End Sub

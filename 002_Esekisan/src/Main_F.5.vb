@@ -403,6 +403,8 @@ Partial Public Class Main_F
 
 
                 Call KenChk()
+                BSource.Position = BSource.Find("見積コード", rtn)
+                ToolStripStatusLabel1.Text = "  件数は " & KenTbl.Rows.Count & " 件あります      "
                 Call SetCode()
                 If KInChgFlg Then
                     Call PutKin()

@@ -105,7 +105,7 @@ Partial Public Class Main_F
 
     ''' <summary>
     ''' Applies the sort chosen by the two radio groups and the completed-only filter to BSource,
-    ''' then calls PutKin.
+    ''' then calls PutKin and SetCode.
     ''' </summary>
     Public Sub DgSort()
         Dim radiobtn1 As Integer '昇順 降順
@@ -180,6 +180,8 @@ Partial Public Class Main_F
 
         End If
         PutKin()
+        ' 並べ替えや絞り込みで選択中の行が変わるので、選ばれている見積もそれに合わせる
+        SetCode()
     End Sub
 
     ''' <summary>

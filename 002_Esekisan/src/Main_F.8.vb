@@ -107,22 +107,10 @@ Partial Public Class Main_F
 
         If FileFlg Then
             Try
-                SelSort()
+                DgSort()
             Catch ex As Exception
                 ErrMsg(ex.Message, ex.StackTrace, ex.TargetSite.ToString())
             End Try
-        End If
-    End Sub
-
-    ''' <summary>
-    ''' 読み込んだ一覧に保存してある並び順と完了のみ表示をかける（DgSort が PutKin で合計と
-    ''' 未完了の印も出す）。並べ替えで先頭になった行を選択中にする。
-    ''' </summary>
-    Private Sub SelSort()
-        DgSort()
-        ' 完了のみ表示で1件も出ないときは Current がないので、並べ替える前の選択のまま
-        If BSource.Count <> 0 Then
-            SetCode()
         End If
     End Sub
 
@@ -201,7 +189,7 @@ Partial Public Class Main_F
             SetCode()
             ' 起動中は Main_F_Shown が KidouFlg を下ろしてから並べ替え・合計・色付けをする
             If Not KidouFlg Then
-                SelSort()
+                DgSort()
             End If
 
         Catch ex As Exception
