@@ -291,8 +291,8 @@ Public Class MaterialMasterTests
     End Sub
 
     ''' <summary>
-    ''' The reference tab: another estimate file dropped on it lists its lines, filtered by estimate and
-    ''' category; one is added with the reference submitted quantity ratio as the check box says. A
+    ''' The reference tab: another estimate file dropped on it (three estimates, their lines in mixed
+    ''' order) lists each estimate once and its lines, filtered by estimate and category; one is added with the reference submitted quantity ratio as the check box says. A
     ''' file whose categories differ is refused and the listed lines stay.
     ''' </summary>
     <Fact>
@@ -301,11 +301,14 @@ Public Class MaterialMasterTests
                          Dim file As String = EstimateFile("current")
                          Dim book As String = MasterBook("reference", file)
                          Dim other As String = EstimateFile("other")
-                         Exec(other, "INSERT INTO 見積マスタ (見積コード, 見積件名, 月日) VALUES ('E2', '改修工事', '2024-05-01 00:00:00')")
+                         Exec(other, "INSERT INTO 見積マスタ (見積コード, 見積件名, 月日) VALUES ('E2', '改修工事', '2024-05-01 00:00:00'), ('E3', '増設工事', '2024-06-01 00:00:00')")
                          Exec(other, "INSERT INTO 材料集計表 (見積コード, 工事項目コード, 材料番号, 分類コード, 材料名, 規格, 原価数量, 単位, 原価単価, 工量, 提出数量, 提出単価, 備考, Chk) VALUES " &
                                      "('E1', 1, 1, 'A001', 'IV電線', '1.6mm', 50, 'm', 48, 2.5, 50, 50, NULL, 0), " &
+                                     "('E1', 1, 2, 'A003', 'PF管', '16', 5, 'm', 90, 1, 5, 100, NULL, 0), " &
                                      "('E2', 1, 1, 'A002', 'CVケーブル', '8sq-3C', 30, 'm', 1000, 10, 36, 1100, '再使用', 0), " &
-                                     "('E2', 1, 2, 'A001', 'IV電線', '2.0mm', 10, 'm', 65, 3, 10, 70, NULL, 0)")
+                                     "('E3', 1, 1, 'A001', 'VVF', '2.0-2C', 8, 'm', 120, 1, 8, 130, NULL, 0), " &
+                                     "('E2', 1, 2, 'A001', 'IV電線', '2.0mm', 10, 'm', 65, 3, 10, 70, NULL, 0), " &
+                                     "('E3', 1, 2, 'A001', 'VVF', '1.6-2C', 4, 'm', 90, 4, 4, 100, NULL, 0)")
                          Dim renamed As String = EstimateFile("renamed-ref")
                          Exec(renamed, "UPDATE 分類マスタ SET 分類名 = '電線類' WHERE 分類コード = 'A001'")
                          Exec(renamed, "INSERT INTO 材料集計表 (見積コード, 工事項目コード, 材料番号, 分類コード, 材料名, 規格, 原価数量, 単位, 原価単価) VALUES ('E1', 1, 1, 'A001', '別の電線', 'x', 1, 'm', 1)")
@@ -317,7 +320,7 @@ Public Class MaterialMasterTests
                                                                          Drop(z.Label11, renamed)
                                                                          Assert.Contains("分類コードが一致しません" & vbCrLf & "処理を中止します", Messages)
                                                                          z.Button3.PerformClick()
-                                                                         Assert.Equal({"すべての工事件名", "改修工事", "新築工事"}, z.ComboBox5.Items.Cast(Of String).OrderBy(Function(k) k <> "すべての工事件名").ThenBy(Function(k) k))
+                                                                         Assert.Equal({"すべての工事件名", "増設工事", "改修工事", "新築工事"}, z.ComboBox5.Items.Cast(Of String).OrderBy(Function(k) k <> "すべての工事件名").ThenBy(Function(k) k))
                                                                          z.ComboBox5.SelectedIndex = z.ComboBox5.FindStringExact("改修工事")
                                                                          Assert.Equal({"【A001】電線", "【A002】ケーブル"}, From n As TreeNode In z.TreeView2.Nodes Select n.Text)
                                                                          z.TreeView2.SelectedNode = z.TreeView2.Nodes("A001").Nodes(0)

@@ -213,9 +213,9 @@ Partial Public Class Zaimas_f
         For Each dr As DataRowView In ZaiInputView
             If IsDBNull(dr("見積件名")) = False Then
                 ' FindStringExact ignores case, so project names that differ only in case collapse
-                ' into one entry. The search covers the whole list, so carrying idx over does not
-                ' skip items.
-                idx = cmbobuf.FindStringExact(dr("見積件名"), idx)
+                ' into one entry. The whole list is searched each time (under Mono a start index at
+                ' the last item never returns when the name is not listed).
+                idx = cmbobuf.FindStringExact(dr("見積件名"))
                 If idx = -1 Then
                     cmbobuf.Items.Add(dr("見積件名"))
                 End If
