@@ -160,7 +160,8 @@ Public Class MaterialMasterTests
     ''' <summary>
     ''' The start checks and loads the master the settings name; another workbook dropped on the
     ''' list replaces it; an estimate file whose categories differ from the master's, dropped on the
-    ''' list, makes File.BunChk refuse the master.
+    ''' list or opened with the button, makes File.BunChk refuse the master (once), a matching one
+    ''' makes it usable again.
     ''' </summary>
     <Fact>
     Public Sub StartLoadsTheMasterAndBunChkComparesCategories()
@@ -181,10 +182,20 @@ Public Class MaterialMasterTests
                          Assert.Equal(other, INI.ReadINI("ZaiMaster", "MasFileName", ""))
                          Assert.Equal(4, LoadZairyoMaster.LoadMasTerDset.Tables("LoadMasTerTbl").Rows.Count)
 
+                         Dim refusals As Func(Of Integer) = Function() Messages.FindAll(Function(m) m.StartsWith("現在設定してある材料マスタと分類名或いは分類コードが一致しないため")).Count
                          Drop(list, renamed)
                          Assert.Equal(renamed, sekisan.DefFilePath)
                          Assert.False(sekisan.MasterFileChkFlg)
-                         Assert.Contains(Messages, Function(m) m.StartsWith("現在設定してある材料マスタと分類名或いは分類コードが一致しないため"))
+                         Assert.Equal(1, refusals())
+                         For Each opened As String In {file, EstimateFile("renamed2")}
+                             If opened <> file Then Exec(opened, "UPDATE 分類マスタ SET 分類名 = '電線管類' WHERE 分類コード = 'A003'")
+                             Pump()
+                             OnFileDialog(opened)
+                             main.ToolStripButton1.PerformClick()
+                             Assert.Equal(opened, sekisan.DefFilePath)
+                             Assert.Equal(opened = file, sekisan.MasterFileChkFlg)
+                         Next
+                         Assert.Equal(2, refusals())
                          CloseMain(main)
                      End Sub)
     End Sub

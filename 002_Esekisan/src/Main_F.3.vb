@@ -145,18 +145,8 @@ Partial Public Class Main_F
 
     '材料ファイルを開く
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
+        ' 材料記号のチェックは開いたファイルについて EstimateFileSet がする
         FileOpen()
-
-        '材料記号のチェック
-        If MasterFileName <> Nothing Then
-            If BunChk() Then
-                MasterFileChkFlg = True
-            Else
-                MasterFileChkFlg = False
-                MsgBox("現在設定してある材料マスタと分類名或いは分類コードが一致しないため" & vbCrLf &
-                       "材料マスタは利用できません", vbOKOnly)
-            End If
-        End If
 
         ' The filter is cleared first so Count covers every row. Any loaded material input is then
         ' discarded along with its file path.
