@@ -23,20 +23,25 @@ Public Class ExcelJobsTests
 
     ''' <summary>
     ''' The export: the template's copy saved under the template's own format, holding the header,
-    ''' the totals with tax at the settings' rate, the work item list and the lines.
+    ''' the totals with tax at the settings' rate, the work item list and the lines, then opened.
     ''' </summary>
     <Fact>
     Public Sub ExportFillsTheTemplateWithTheEstimate()
         UiThread.Run(Sub()
                          Dim estimateFile As String = NewEstimate("excel-export")
                          Dim template As String = NewTemplate(estimateFile, ".xlsx")
-                         Reset("[Main]" & vbLf & "DefFilePath=" & estimateFile & vbLf & "[ExcelExp]" & vbLf & "ExcelTmplateFile=" & template & vbLf)
+                         Reset("[Main]" & vbLf & "DefFilePath=" & estimateFile & vbLf & "[ExcelExp]" & vbLf & "ExcelTmplateFile=" & template & vbLf & "ExcelOpenFlg=True" & vbLf)
                          sekisan.Zei = 0.08F
                          Dim main As Main_F = StartMain()
+                         Dim oldPath As String = Nothing
+                         Dim opened As String = FakeOpener(Path.GetDirectoryName(estimateFile), "excel", oldPath)
                          Try
                              Dim saved As String = Path.Combine(Path.GetDirectoryName(estimateFile), "export-out")
                              Export(main, saved, True)
                              Assert.Empty(Messages)
+                             ' エクスポート後にエクセルで開く: the saved workbook goes to the desktop's opener
+                             WaitFor(Function() System.IO.File.Exists(opened), what:="the workbook to be opened")
+                             Assert.Equal(saved & ".xlsx", System.IO.File.ReadAllText(opened).Trim())
 
                              ' The dialog names the file after the template's format.
                              Dim book As IWorkbook = WorkbookFactory.Create(saved & ".xlsx")
@@ -58,6 +63,7 @@ Public Class ExcelJobsTests
                              Assert.Equal({"IV 2.0mm 35 100 m 3500 45 100 4500", "労務費 電工 20000 2.5 人工 50000 25000 2.5 62500",
                                            "PF管 16 101 50.5 m 5101 120 50.5 6060", "LED照明 40W 8500 10 台 85000 10500 10 105000"}, lines)
                          Finally
+                             Environment.SetEnvironmentVariable("PATH", oldPath)
                              CloseMain(main)
                          End Try
                      End Sub)

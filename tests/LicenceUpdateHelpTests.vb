@@ -283,7 +283,7 @@ Public Class LicenceUpdateHelpTests
 
     ''' <summary>
     ''' The update check (menu アップデートをチェック) against the stand-in server: a newer version
-    ''' is offered for download, an older one is reported as the newest being in use.
+    ''' is offered, downloaded and its folder opened, an older one is reported as the newest being in use.
     ''' </summary>
     <Fact>
     Public Sub UpdateCheckOffersANewerVersionOnly()
@@ -295,19 +295,28 @@ Public Class LicenceUpdateHelpTests
                          Dim main As Main_F = StartMain("")
                          Dim versionFile As String = Path.Combine(folder, "NewEsekisanVer.pex")
                          Dim version As String = "[Ver]" & vbCrLf & "NumVer={0}" & vbCrLf & "UpDate=2026/12/01" & vbCrLf & "FileName=EsekisanSetup.msi" & vbCrLf
+                         Dim download As String = Path.Combine(folder, "DownLoad" & Process.GetCurrentProcess().Id)
+                         webmodule.SekisanDownLoadPath = download & "\"
+                         Dim oldPath As String = Nothing
+                         Dim opened As String = FakeOpener(folder, "download", oldPath)
                          Try
-                             ' 3.0.1.0 is newer than the program (3.0.0.0): the download is offered, and declined
+                             ' 3.0.1.0 is newer than the program (3.0.0.0): the download is offered, saved and its folder opened
                              System.IO.File.WriteAllBytes(versionFile, Encrypt(String.Format(version, "3010")))
-                             Answer(DialogResult.No)
                              main.アップデートをチェックToolStripMenuItem.PerformClick()
                              ' 2.9.0.0 is older
                              System.IO.File.WriteAllBytes(versionFile, Encrypt(String.Format(version, "2900")))
                              main.アップデートをチェックToolStripMenuItem.PerformClick()
                          Finally
                              server.Kill()
+                             Environment.SetEnvironmentVariable("PATH", oldPath)
                          End Try
                          CloseMain(main)
-                         Assert.Equal({"見積書作成の" & vbCrLf & "新しいバージョンが有ります" & vbCrLf & "ダウンロードしますか", "最新バージョンです", "終了しますか"}, Messages)
+                         Assert.Equal({"見積書作成の" & vbCrLf & "新しいバージョンが有ります" & vbCrLf & "ダウンロードしますか",
+                                       "ダウンロードしました" & vbCrLf & "EsekisanSetup.msi" & vbCrLf & "セットアップは見積書作成を閉じてから実行してください",
+                                       "最新バージョンです", "終了しますか"}, Messages)
+                         Assert.Equal("placeholder", System.IO.File.ReadAllText(Path.Combine(download, "EsekisanSetup.msi")))
+                         WaitFor(Function() System.IO.File.Exists(opened), what:="the download folder to be opened")
+                         Assert.Equal(download & "/", System.IO.File.ReadAllText(opened).Trim())
                      End Sub)
     End Sub
 

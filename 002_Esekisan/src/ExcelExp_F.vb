@@ -1232,9 +1232,10 @@ L1:
 
         Dim p As New System.Diagnostics.Process()
 
-        ' The file is started by name, so it opens in the program Windows associates with it. A
-        ' failure to start is ignored without a message.
+        ' The file is started by name, so it opens in the program associated with it (on Linux
+        ' through xdg-open). A failure to start is ignored without a message.
         p.StartInfo.FileName = Excelfilename
+        File.XdgOpenSet(p.StartInfo)
 
         Try
             p.Start()

@@ -166,11 +166,12 @@ Module File
 
     ''' <summary>
     ''' Mono 6.8 cannot shell-open a document or folder by its name (Win32Exception), so on Linux the
-    ''' start info is turned into the desktop's xdg-open given it.
+    ''' start info is turned into the desktop's xdg-open given it (with "/" for the program's "\",
+    ''' which MONO_IOMAP maps only inside the program).
     ''' </summary>
     Public Sub XdgOpenSet(ByVal Info As ProcessStartInfo)
         If Environment.OSVersion.Platform = PlatformID.Unix Then
-            Info.Arguments = """" & Info.FileName & """"
+            Info.Arguments = """" & Info.FileName.Replace("\", "/") & """"
             Info.FileName = "xdg-open"
         End If
     End Sub

@@ -415,7 +415,9 @@ Module webmodule
                     End If
                     My.Computer.Network.DownloadFile(DownLoadUrl & GetFileName, SekisanDownLoadPath & GetFileName, "", "", False, 60000, True, FileIO.UICancelOption.DoNothing) 'Monoでは進行状況の画面(showUI)を出すと例外になる
                     MessageBox.Show("ダウンロードしました" & vbCrLf & GetFileName & vbCrLf & "セットアップは見積書作成を閉じてから実行してください")
-                    System.Diagnostics.Process.Start(SekisanDownLoadPath)
+                    Dim Info As New ProcessStartInfo(SekisanDownLoadPath)
+                    File.XdgOpenSet(Info)
+                    System.Diagnostics.Process.Start(Info)
                 End If
             Else
                 If flg Then
