@@ -810,7 +810,8 @@ Public Class BreakdownTests
 
     ''' <summary>
     ''' The rounding the totals rest on: Kake multiplies and rounds half away from zero to its unit
-    ''' (1 yen, 100 yen, 1000 yen, 0.01 man-days), Wari divides to its unit, infinite over zero.
+    ''' (1 yen, 100 yen, 1000 yen, 0.01 man-days), Wari divides to its unit, infinite over zero;
+    ''' a half of the figures as typed rounds up.
     ''' </summary>
     <Fact>
     Public Sub KakeAndWariRoundToTheirUnit()
@@ -823,6 +824,9 @@ Public Class BreakdownTests
         Assert.Equal(1.09F, sekisan.Wari(14400, 13200, 0.01))
         Assert.Equal(0.333F, sekisan.Wari(1, 3, 0.001))
         Assert.True(Single.IsPositiveInfinity(sekisan.Wari(100, 0, 0.01)))
+        ' Halves of the typed figures round up (0.7 is not widened to 0.699999988)
+        Assert.Equal(704.0F, sekisan.Kake(1005, 0.7, 1))
+        Assert.Equal(1.001F, sekisan.Wari(10005, 10000, 0.001))
     End Sub
 
 End Class

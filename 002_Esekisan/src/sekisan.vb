@@ -88,12 +88,22 @@ Module sekisan
 
     ''' <summary>a×bをunitの倍数に四捨五入する</summary>
     Public Function Kake(ByVal a As Single, ByVal b As Single, ByVal unit As Single) As Single
-        Return CSng(Math.Round(CDbl(a) * CDbl(b) / CDbl(unit), MidpointRounding.AwayFromZero) * CDbl(unit))
+        If Single.IsNaN(a * b) OrElse Single.IsInfinity(a * b) Then Return a * b
+        Return CSng(Math.Round(Dec(a) * Dec(b) / Dec(unit), MidpointRounding.AwayFromZero) * Dec(unit))
     End Function
 
     ''' <summary>a÷bをunitの倍数に四捨五入する(bが0なら無限大)</summary>
     Public Function Wari(ByVal a As Single, ByVal b As Single, ByVal unit As Single) As Single
-        Return CSng(Math.Round(CDbl(a) / CDbl(b) / CDbl(unit), MidpointRounding.AwayFromZero) * CDbl(unit))
+        If Single.IsNaN(a / b) OrElse Single.IsInfinity(a / b) Then Return a / b
+        Return CSng(Math.Round(Dec(a) / Dec(b) / Dec(unit), MidpointRounding.AwayFromZero) * Dec(unit))
+    End Function
+
+    ''' <summary>
+    ''' Singleを入力したとおりの10進数に(0.7Fは0.7)。そのままDoubleに広げると0.699999988になり、
+    ''' 1005×0.7の半端703.5が切り捨てられる
+    ''' </summary>
+    Private Function Dec(ByVal x As Single) As Decimal
+        Return Decimal.Parse(x.ToString("R", Globalization.CultureInfo.InvariantCulture), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture)
     End Function
 
     ''' <summary>Shift_JISのバイト数(全角は2)</summary>
