@@ -410,6 +410,7 @@ Public Class ExcelExp_F
 
         ' 終了処理
 L0:
+        On Error Resume Next
         ' MRComObject sets each variable to Nothing, so anything released earlier is skipped here.
         ' Variables never assigned on the error path are Nothing as well.
         MRComObject(xlrangeWork) : MRComObject(xlsheet) : MRComObject(xlsheets)
@@ -597,6 +598,9 @@ L1:
                     MessageBox.Show("エラーが発生" + vbCrLf + ex.Message + vbCrLf + "ErrorCode = " & Err.Number, "Error",
                             MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Select
+            Me.Button2.Enabled = True
+            Me.Button1.Enabled = True '3
+            Me.Button5.Enabled = True
         End Try
 
     End Sub
@@ -798,9 +802,9 @@ L1:
             Me.DataGridView4.DataSource = ExpSetkoumokuTbl
 
         Catch ex As Exception
-            ' An error ends the build here; rows added so far remain, and Button5_Click continues
-            ' the export with them.
+            ' An error ends the build here and is passed on, so Button5_Click stops the export.
             Call sekisan.ErrMsg(ex.Message, ex.StackTrace, ex.TargetSite.ToString)
+            Throw
         End Try
 
     End Sub
