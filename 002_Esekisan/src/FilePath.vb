@@ -96,6 +96,7 @@ Public Class FilePath
 
             Dim StringColor As Brush = New SolidBrush(ListBox1.ForeColor)
             e.Graphics.DrawString(CStr(ListBox1.Items(e.Index)), e.Font, StringColor, New RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height))
+            StringColor.Dispose()
 
             'フォーカスを示す
             e.DrawFocusRectangle()
