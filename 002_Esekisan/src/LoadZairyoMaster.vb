@@ -237,6 +237,7 @@ Module LoadZairyoMaster
 
                     If IsDBNull(datarowM.Item("マスタ表示名")) Then  'マスター表示名が空白なら
                         datarowM.Item("材料名") = NullStr   '2.31.2追加
+                        datarowM.Item("マスタ表示名") = NullStr
                         MsgBox(datarowM.Item("分類コード") & "は材料名がありません" & vbCrLf &
                                "この材料名は(" & NullStr & ")で表示されます") '2.31.2追加
 
