@@ -66,9 +66,9 @@ Partial Public Class Main_F
             TmpTable2 = dtst.Tables("NewTmp")
             For Each sqllQuery As DataRow In TmpTable1.Rows
                 If Not IsDBNull(sqllQuery("経費名")) Then
-                    ' Only rows whose 計算基準 is below 10 are carried over. Rows without an expense
+                    ' Only rows whose 計算基準 is empty or below 10 are carried over. Rows without an expense
                     ' name are skipped before this test.
-                    If sqllQuery("計算基準") < 10 Then
+                    If IsDBNull(sqllQuery("計算基準")) OrElse sqllQuery("計算基準") < 10 Then
                         Dim drwPsql As DataRow = dtst.Tables("NewTmp").NewRow()
                         If Not IsDBNull(sqllQuery("ランク")) Then
                             ' Rank letters A to Z become order numbers 1 to 26, so A gives 1 and Z
@@ -176,7 +176,7 @@ Partial Public Class Main_F
                         End If
                         drwPsql.EndEdit()
                         dtst.Tables("NewTmp").Rows.Add(drwPsql)
-                        vPgb.Value = myCounter + TmpTable1.Rows.Count / nCounter
+                        vPgb.Value = myCounter + nCounter / TmpTable1.Rows.Count
                     End If
                 End If
             Next sqllQuery
