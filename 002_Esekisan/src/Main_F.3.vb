@@ -285,7 +285,16 @@ Partial Public Class Main_F
                     BSource.EndEdit()
                     Dim CB As New OleDb.OleDbCommandBuilder
                     CB.DataAdapter = KenDAdp
-                    KenDAdp.Update(Dset, "KenTbl")
+                    Try
+                        KenDAdp.Update(Dset, "KenTbl")
+                    Catch ex As Exception
+                        ErrMsg(ex.Message, ex.StackTrace, ex.TargetSite.ToString())
+                        If MessageBox.Show("終了しますか", "見積書作成の終了", MessageBoxButtons.YesNo,
+                                           MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
+                            e.Cancel = True '閉じない
+                            Exit Sub
+                        End If
+                    End Try
                 End If
 
 
