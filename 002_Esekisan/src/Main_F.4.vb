@@ -147,7 +147,7 @@ Partial Public Class Main_F
     Private Sub DTParser(ByVal sender As Object, ByVal e As ConvertEventArgs)
         If Equals(e.DesiredType, GetType(DateTime)) AndAlso
            Equals(e.Value.GetType(), GetType(DateTime)) AndAlso
-           CStr(e.Value).Equals(Today) Then
+           CDate(e.Value).Equals(Today) Then
             'データソースを更新する際に、Today（現在の日付）ならば、
             '値をDBNullにする
             e.Value = DBNull.Value
@@ -316,9 +316,10 @@ Partial Public Class Main_F
                         MsgBox("変更しませんでした", MsgBoxStyle.OkOnly)
                     End If
                 End If
-                Setting_F.Dispose()
             Catch ex As Exception
                 sekisan.ErrMsg(ex.Message, ex.StackTrace, ex.TargetSite.ToString)
+            Finally
+                Setting_F.Dispose()
             End Try
         End With
     End Sub
