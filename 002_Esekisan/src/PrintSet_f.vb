@@ -790,6 +790,7 @@ Public Class PrintSet_f
             If Picflg Then
                 PictureBox1.Image.Dispose()
                 PictureBox1.Image = Nothing
+                Picflg = False
             End If
             PictureBox1.Image = Image.FromFile(Me.PicFileName)
             Picsizeset()
