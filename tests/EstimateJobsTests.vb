@@ -332,7 +332,7 @@ Public Class EstimateJobsTests
 
     ''' <summary>
     ''' The selected estimate exported to a new file opens from it with its work items and lines,
-    ''' and imported back through SekiImp_F under a new code it joins the first file with them. An
+    ''' and imported back through SekiImp_F under a new code (its 提出先 left empty) it joins the first file with them. An
     ''' export to a place where no file can be made leaves the open file as it was.
     ''' </summary>
     <Fact>
@@ -362,6 +362,7 @@ Public Class EstimateJobsTests
 
                              ChooseFile(estimateFile)
                              main.ToolStripButton1.PerformClick()
+                             Exec(exported, "UPDATE 見積マスタ SET 提出先 = NULL")
                              OnForm(Of SekiImp_F)(Sub(imp)
                                                       ChooseFile(exported)
                                                       OnForm(Of NewKenmei)(Sub(k)

@@ -364,7 +364,7 @@ Partial Public Class Main_F
 
         ' 月日 is carried through this form's TextBox2, not a binding, and is written back only on
         ' OK.
-        TextBox2.Text = BSource.Current("月日")
+        TextBox2.Text = BSource.Current("月日").ToString
         KenEditDlg.StartPosition = FormStartPosition.CenterParent
 
 

@@ -285,6 +285,9 @@ Public Class SekiImp_F
     End Sub
 
     Private Sub DataGridView1_CellMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles DataGridView1.CellMouseDoubleClick
+        If e.RowIndex < 0 Then
+            Exit Sub
+        End If
         If ImpChk() = False Then
             MsgBox("インポートするマスタファイルと元のマスタファイルが一致しません" & vbCrLf &
                "インポートするマスタファイルと元のマスタファイルとは" & vbCrLf &
@@ -349,7 +352,7 @@ Public Class SekiImp_F
     End Function
 
     ''' <summary>
-    ''' ImpSekisanCode is refreshed only here, on load and on a grid click. ImpKenmei copies detail
+    ''' ImpSekisanCode is refreshed only here, on load, on a grid click and at the start of ImpKenmei. ImpKenmei copies detail
     ''' rows by this code, not by ImpBSource.Current.
     ''' </summary>
     Private Sub SetCode()
@@ -389,14 +392,19 @@ Public Class SekiImp_F
         Dim PrgCnt As Long
 
         ToolStripProgressBar1.Value = 0
+        SetCode()
 
         ' NewKenmei is prefilled from the current row. The user may change the code, name,
         ' recipient, person and date there.
         NewKenmei.TextBox1.Text = ImpBSource.Current("見積コード")
         NewKenmei.TextBox2.Text = ImpBSource.Current("見積件名")
-        NewKenmei.ComboBox1.Text = ImpBSource.Current("提出先")
-        NewKenmei.ComboBox2.Text = ImpBSource.Current("担当者")
-        NewKenmei.MonthCalendar1.SetDate(ImpBSource.Current("月日"))
+        NewKenmei.ComboBox1.Text = ImpBSource.Current("提出先").ToString
+        NewKenmei.ComboBox2.Text = ImpBSource.Current("担当者").ToString
+        If IsDBNull(ImpBSource.Current("月日")) Then
+            NewKenmei.MonthCalendar1.SetDate(Date.Today)
+        Else
+            NewKenmei.MonthCalendar1.SetDate(ImpBSource.Current("月日"))
+        End If
         NewKenmei.StartPosition = FormStartPosition.CenterParent
 
         NewKenmei.Height = 270
