@@ -537,7 +537,7 @@ Public Class BreakdownTests
 
     ''' <summary>
     ''' A material master workbook dropped on the material grid is checked and becomes the master the
-    ''' picker shows; one that fails the check leaves the master as it was.
+    ''' picker shows (by clicks and by keys); one that fails the check leaves the master as it was.
     ''' </summary>
     <Fact>
     Public Sub DroppedWorkbookBecomesTheMaster()
@@ -573,6 +573,14 @@ Public Class BreakdownTests
                                                Pick(u, 0, 3, "OnCellClick")
                                                Pick(u, 3, 3, "OnCellClick")
                                                Assert.Equal("1|A001|IV|1.6|10|m|45|0.01|10|45|", Lines(g).Single())
+                                               ' The same by keys: Backspace back to the names, Enter on IV, Enter on its spec 2.0.
+                                               Dim key As Action(Of Keys) = Sub(k) Raise(u.DataGridView3, "OnKeyDown", New KeyEventArgs(k))
+                                               key(Keys.Back)
+                                               u.DataGridView3.CurrentCell = u.DataGridView3(1, 0)
+                                               key(Keys.Enter)
+                                               u.DataGridView3.CurrentCell = u.DataGridView3(3, 0)
+                                               key(Keys.Enter)
+                                               Assert.Equal("IV 2.0 m 60 0.012", String.Join(" ", u.ZaiInCb12.Text, u.ZaiInCb13.Text, u.ZaiInCb15.Text, u.ZaiInTxt16.Text, u.ZaiInTxt17.Text))
 
                                                OnForm(Of masload_f)(AddressOf EndMasterCheck)
                                                Raise(g, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, {bad}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.None))

@@ -20,8 +20,8 @@ Partial Public Class Utiwake_F
 #End Region
 
     Private Sub DataGridView3_CellClick(sender As Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView3.CellClick
-        ' Any runtime error here jumps to L1 and ends the handler with no message. Calcstr keeps
-        ' whatever was already appended to it.
+        ' Any runtime error here jumps to L1. On the number pad it shows the message and resets
+        ' Calcstr to the value shown in the box; elsewhere it ends the handler with no message.
         On Error GoTo L1
         'IsDBNullによる判定
         If Not IsDBNull(DataGridView3.CurrentCell.Value) Then
@@ -52,11 +52,10 @@ Partial Public Class Utiwake_F
                         ' 2147483647 makes the conversion throw after the digit has been appended.
                         ZaiInTxt14.Text = CStr(Convert.ToInt32(Calcstr))
                     ElseIf str = "DEL" Then
-                        ' When only one digit remains, this leaves an empty string.
-                        ' Convert.ToInt32 rejects an empty string, so the handler ends and the box
-                        ' keeps its old text.
-                        Calcstr = Calcstr.Substring(0, Calcstr.Length - 1)
-                        ZaiInTxt14.Text = CStr(Convert.ToInt32(Calcstr))
+                        ' When only one digit or none remains, the buffer is cleared and the box
+                        ' is left blank.
+                        If Len(Calcstr) > 1 Then Calcstr = Calcstr.Substring(0, Calcstr.Length - 1) Else Calcstr = Nothing
+                        ZaiInTxt14.Text = If(Calcstr Is Nothing, Nothing, CStr(Convert.ToInt32(Calcstr)))
                     ElseIf str = "CLR" Then
                         Calcstr = Nothing
                         ZaiInTxt14.Text = Nothing
@@ -72,14 +71,18 @@ Partial Public Class Utiwake_F
             End Select
         End If
 L1:
+        If Err.Number <> 0 AndAlso ZaiMasDgvSet = 3 Then
+            Calcstr = If(ZaiInTxt14.Text = "", Nothing, ZaiInTxt14.Text)
+            MsgBox(Err.Description)
+        End If
     End Sub
     Private Sub KikakuSet()
         ' Single quotes are doubled so that names containing an apostrophe still parse in the
-        ' filter. The * and % characters still act as LIKE wildcards, and that can match several
-        ' rows.
+        ' filter. The material and spec names are compared with =, so a * or % in them is an
+        ' ordinary character.
         Masdv.RowFilter = "分類コード LIKE '" & Replace(Bcode, "'", "''") _
-            & "' AND マスタ表示名 LIKE '" & Replace(MasZaimei, "'", "''") _
-            & "' AND 規格 LIKE '" & Replace(MasKikakumei, "'", "''") & "'"
+            & "' AND マスタ表示名 = '" & Replace(MasZaimei, "'", "''") _
+            & "' AND 規格 = '" & Replace(MasKikakumei, "'", "''") & "'"
         Dim RRR As Integer = Masdv.Count
 
         Dim TankaR As Integer
@@ -165,7 +168,7 @@ L1:
     ''' </summary>
     Private Sub ZaiNameSet(ZaiName As String)
         Masdv.RowFilter = "分類コード LIKE '" & Replace(Bcode, "'", "''") _
-            & "' AND マスタ表示名 LIKE '" & Replace(ZaiName, "'", "''") & "'"
+            & "' AND マスタ表示名 = '" & Replace(ZaiName, "'", "''") & "'"
         Dim TRR As Integer = Masdv.Count
         ''TRRには選択された材料数が保存される
 
@@ -257,7 +260,7 @@ L1:
                     ' Kikakudv is filtered by display name. KikakuSet later narrows Masdv by the
                     ' same name.
                     Kikakudv.RowFilter = "分類コード LIKE '" & Replace(Bcode, "'", "''") _
-                            & "' AND マスタ表示名 LIKE '" & Replace(MasZaimei, "'", "''") & "'"
+                            & "' AND マスタ表示名 = '" & Replace(MasZaimei, "'", "''") & "'"
 
 
                     DataGridView3.DataSource = Kikakudv
@@ -318,8 +321,9 @@ L1:
 
                         '材料の選択
 
+                        MasZaimei = J7
                         Kikakudv.RowFilter = "分類コード LIKE '" & Replace(Bcode, "'", "''") _
-                            & "' AND マスタ表示名 LIKE '" & Replace(J7, "'", "''") & "'"
+                            & "' AND マスタ表示名 = '" & Replace(J7, "'", "''") & "'"
 
 
                         DataGridView3.DataSource = Kikakudv
@@ -341,6 +345,8 @@ L1:
                         Calcdgini()
                         DataGridView3.CurrentCell = DataGridView3(0, 3)
                         ZaiInCb13.Text = J7
+                        MasKikakumei = J7
+                        KikakuSet()
                     End If
 
                 Case 3
@@ -393,7 +399,7 @@ L1:
 
                         Case Keys.Delete
                             .CurrentCell = .Item(3, 0)
-                            Calcstr = Calcstr.Substring(0, Calcstr.Length - 1)
+                            If Len(Calcstr) > 1 Then Calcstr = Calcstr.Substring(0, Calcstr.Length - 1) Else Calcstr = Nothing
                             ZaiInTxt14.Text = CStr(Convert.ToInt32(Calcstr))
                         Case Keys.Home
                             .CurrentCell = .Item(3, 1)
@@ -410,6 +416,10 @@ L1:
             End Select
         End With
 L1:
+        If Err.Number <> 0 AndAlso ZaiMasDgvSet = 3 Then
+            Calcstr = If(ZaiInTxt14.Text = "", Nothing, ZaiInTxt14.Text)
+            MsgBox(Err.Description)
+        End If
     End Sub
 
     ''' <summary>
@@ -802,6 +812,7 @@ L1:
         ' An empty box is accepted.
         If ZaiInTxt14.Text <> Nothing AndAlso IsNumeric(ZaiInTxt14.Text) = False Then
             MsgBox("数値を入力してください")
+            e.Cancel = True
             ZaiInTxt14.Focus()
             ZaiInTxt14.SelectAll()
         End If
