@@ -162,8 +162,9 @@ Public Class BreakdownTests
     End Function
 
     ''' <summary>
-    ''' Lines typed, entered with the number pad, added by button, F12 and Shift+Enter; 完了 keeps
-    ''' them, shows their sums, marks the item finished and puts the estimate's totals in the list.
+    ''' Lines typed, entered with the number pad, added by button, F12 and Shift+Enter (not by a capital
+    ''' letter typed); 完了 keeps them, shows their sums, marks the item finished and puts the
+    ''' estimate's totals in the list.
     ''' </summary>
     <Fact>
     Public Sub BreakdownLinesAreTotalledKeptAndTheItemFinished()
@@ -192,6 +193,8 @@ Public Class BreakdownTests
                                                u.ZaiInTxt14.Text = "40"
                                                u.ZaiInTxt16.Text = "160"
                                                u.ZaiInTxt17.Text = "0.03"
+                                               Raise(u.ZaiInCb18, "OnKeyDown", New KeyEventArgs(Keys.M Or Keys.Shift))
+                                               Assert.Equal(2, Grid(u, False).Rows.Count)
                                                Raise(u.ZaiInTxt17, "OnKeyDown", New KeyEventArgs(Keys.Return Or Keys.Shift))
                                                AddLabour(u, "労務費", "配線工事", "1", "50000")
                                                u.KeiInCB21.SelectedItem = "運搬費"

@@ -60,7 +60,7 @@ Partial Public Class Utiwake_F
     Private Sub KeiInTxt24_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles KeiInTxt24.KeyDown, KeiInTxt26.KeyDown
         ' Shift+Enter adds the expense line. With CheckBox7 on, the remark combo is cleared for
         ' the next entry.
-        If (e.Modifiers And Keys.Shift) = Keys.Shift AndAlso (e.KeyData And Keys.Return) = Keys.Return Then
+        If (e.Modifiers And Keys.Shift) = Keys.Shift AndAlso e.KeyCode = Keys.Return Then
             KeiNewData() : If CheckBox7.Checked Then KeiInCb28.Text = Nothing
         End If
     End Sub
@@ -123,12 +123,12 @@ Partial Public Class Utiwake_F
                 Zaimas_f.ZaiInCb18.Items.Add(BIrow.Item("備考"))
                 Zaimas_f.ComboBox4.Items.Add(BIrow.Item("備考"))
             Next
-            ' ComboBox.MaxDropDownItems only accepts 1 to 100. An empty unit or remark table, or
-            ' one over 100 rows, throws here. The Catch then reports it.
-            Zaimas_f.ZaiInCb15.MaxDropDownItems = TanniTbl.Rows.Count
-            Zaimas_f.ZaiInCb18.MaxDropDownItems = BikouTbl.Rows.Count
-            Zaimas_f.ComboBox3.MaxDropDownItems = TanniTbl.Rows.Count
-            Zaimas_f.ComboBox4.MaxDropDownItems = BikouTbl.Rows.Count
+            ' ComboBox.MaxDropDownItems only accepts 1 to 100, so the row counts are kept within
+            ' that range.
+            Zaimas_f.ZaiInCb15.MaxDropDownItems = Math.Min(100, Math.Max(1, TanniTbl.Rows.Count))
+            Zaimas_f.ZaiInCb18.MaxDropDownItems = Math.Min(100, Math.Max(1, BikouTbl.Rows.Count))
+            Zaimas_f.ComboBox3.MaxDropDownItems = Math.Min(100, Math.Max(1, TanniTbl.Rows.Count))
+            Zaimas_f.ComboBox4.MaxDropDownItems = Math.Min(100, Math.Max(1, BikouTbl.Rows.Count))
             Zaimas_f.DataGridView2.DataSource = BikouTbl
             Zaimas_f.Label31.Text = SuuKake.ToString("0.00")
             Zaimas_f.Label32.Text = TanKake.ToString("0.00")
@@ -373,19 +373,19 @@ Partial Public Class Utiwake_F
     End Sub
 
     Private Sub ZaiInTxt14_KeyDown(sender As Object, e As KeyEventArgs) Handles ZaiInTxt14.KeyDown, ZaiInTxt16.KeyDown, ZaiInTxt17.KeyDown
-        If (e.Modifiers And Keys.Shift) = Keys.Shift AndAlso (e.KeyData And Keys.Return) = Keys.Return Then
+        If (e.Modifiers And Keys.Shift) = Keys.Shift AndAlso e.KeyCode = Keys.Return Then
             ZaiNewData() : Exit Sub
         End If
     End Sub
 
     Private Sub ZaiInCb15_KeyDown(sender As Object, e As KeyEventArgs) Handles ZaiInCb15.KeyDown, ZaiInCb18.KeyDown
-        If (e.Modifiers And Keys.Shift) = Keys.Shift AndAlso (e.KeyData And Keys.Return) = Keys.Return Then
+        If (e.Modifiers And Keys.Shift) = Keys.Shift AndAlso e.KeyCode = Keys.Return Then
             ZaiNewData() : Exit Sub
         End If
     End Sub
 
     Private Sub KeiInCb25_KeyDown(sender As Object, e As KeyEventArgs) Handles KeiInCb25.KeyDown, KeiInCb28.KeyDown
-        If (e.Modifiers And Keys.Shift) = Keys.Shift AndAlso (e.KeyData And Keys.Return) = Keys.Return Then
+        If (e.Modifiers And Keys.Shift) = Keys.Shift AndAlso e.KeyCode = Keys.Return Then
             KeiNewData() : If CheckBox7.Checked Then KeiInCb28.Text = Nothing
         End If
     End Sub

@@ -222,9 +222,9 @@ Partial Public Class Utiwake_F
         For Each dr As DataRow In BikouTbl.Rows
             ZaiInCb18.Items.Add(dr.Item("備考"))
         Next
-        ' MaxDropDownItems must be at least 1, so an empty 単位 or 備考 table throws here.
-        ZaiInCb15.MaxDropDownItems = TanniTbl.Rows.Count
-        ZaiInCb18.MaxDropDownItems = BikouTbl.Rows.Count
+        ' MaxDropDownItems only accepts 1 to 100, so the row counts are kept within that range.
+        ZaiInCb15.MaxDropDownItems = Math.Min(100, Math.Max(1, TanniTbl.Rows.Count))
+        ZaiInCb18.MaxDropDownItems = Math.Min(100, Math.Max(1, BikouTbl.Rows.Count))
     End Sub
 
     ''' <summary>
@@ -267,8 +267,8 @@ Partial Public Class Utiwake_F
         KeiInCb25.Text = "式"
 
         KeiInCB21.MaxDropDownItems = BuView.Count
-        KeiInCb25.MaxDropDownItems = TanniTbl.Rows.Count
-        KeiInCb28.MaxDropDownItems = BikouTbl.Rows.Count
+        KeiInCb25.MaxDropDownItems = Math.Min(100, Math.Max(1, TanniTbl.Rows.Count))
+        KeiInCb28.MaxDropDownItems = Math.Min(100, Math.Max(1, BikouTbl.Rows.Count))
     End Sub
 
     ''' <summary>
