@@ -298,9 +298,9 @@ Partial Public Class Main_F
                 End If
 
 
-                ' When ResetFormFlg is set, position and size are not written, so the stored
-                ' layout is kept. Column widths and sort choices are still saved.
-                If Not ResetFormFlg Then
+                ' When ResetFormFlg is set or the window is minimized, position and size are not
+                ' written, so the stored layout is kept. Column widths and sort choices are still saved.
+                If Not ResetFormFlg AndAlso WindowState <> FormWindowState.Minimized Then
                     INI.WriteINI("Main_F", "Top", CStr(Me.Top))
                     INI.WriteINI("Main_F", "Left", CStr(Me.Left))
 

@@ -35,7 +35,7 @@ Partial Public Class Utiwake_F
         Next
         ' Bounds are saved only in the normal state, so a maximized close keeps the last normal
         ' position for the next restore.
-        If WindowState <> FormWindowState.Maximized Then
+        If WindowState = FormWindowState.Normal Then
             INI.WriteINI("Utiwake", "Top", Top)
 
             ' While the narrowed width is active, Left and Width are not saved, so the narrowed
@@ -47,7 +47,7 @@ Partial Public Class Utiwake_F
 
             INI.WriteINI("Utiwake", "Height", Me.Height)
             INI.WriteINI("Utiwake", "ScreenSizeMax", False)
-        Else
+        ElseIf WindowState = FormWindowState.Maximized Then
             INI.WriteINI("Utiwake", "ScreenSizeMax", True)
         End If
         INI.WriteINI("Utiwake", "ScreenWidth", ScreenWidth)
