@@ -511,6 +511,7 @@ Partial Public Class Utiwake_F
                 .DefaultCellStyle.Format = "#,##0"
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 .DefaultCellStyle.BackColor = Color.Beige
+                .ReadOnly = True
                 .DisplayIndex = 7
             End With
 
@@ -538,6 +539,7 @@ Partial Public Class Utiwake_F
                 .DefaultCellStyle.Format = "#,##0"
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 .DefaultCellStyle.BackColor = Color.Cornsilk
+                .ReadOnly = True
                 .DisplayIndex = 10
 
             End With
