@@ -246,12 +246,12 @@ Partial Public Class Utiwake_F
                 If GKak <> 0 Then
                     If JKak <> 0 Then
                         Dg.Item("原価合計", rowno).Value = Kake(GKak, JKak, 1)
-                        If Tanka <> 0 Then
-                            ' Writing 提出単価 raises CellValueChanged for that column. That pass then
-                            ' updates 提出合計 and 単価掛率, so one cost-price edit updates the whole
-                            ' submitted side.
-                            Dg.Item("提出単価", rowno).Value = Kake(GKak, Tanka, 1)
-                        End If
+                    End If
+                    If Tanka <> 0 Then
+                        ' Writing 提出単価 raises CellValueChanged for that column. That pass then
+                        ' updates 提出合計 and 単価掛率, so one cost-price edit updates the whole
+                        ' submitted side.
+                        Dg.Item("提出単価", rowno).Value = Kake(GKak, Tanka, 1)
                     End If
                 Else
                     NullSet("原価単価", Dg, rowno)
@@ -380,9 +380,8 @@ Partial Public Class Utiwake_F
                     End If
                     For Each BuDr In BuView
                         ' Class names are matched on the first four characters of 分類コード. A code
-                        ' shorter than four characters throws here, and the catch below then skips
-                        ' the label update.
-                        If row.Cells("分類コード").Value.ToString.Substring(0, 4) = BuDr("分類コード") Then
+                        ' shorter than four characters is compared whole.
+                        If Microsoft.VisualBasic.Left(row.Cells("分類コード").Value.ToString, 4) = BuDr("分類コード") Then
                             row.Cells("分類名").Value = BuDr("分類名")
                             Exit For
                         End If
@@ -390,7 +389,7 @@ Partial Public Class Utiwake_F
                             My.Application.Log.WriteEntry(" For Each pr In LoadBunMasterTbl.Rowsを実行")
                         End If
                         For Each Pr In LoadZairyoMaster.LoadBunMasterTbl.Rows
-                            If row.Cells("分類コード").Value.ToString.Substring(0, 4) = Pr("分類コード") Then
+                            If Microsoft.VisualBasic.Left(row.Cells("分類コード").Value.ToString, 4) = Pr("分類コード") Then
                                 row.Cells("分類名").Value = Pr("分類名")
                                 Exit For
                             End If
