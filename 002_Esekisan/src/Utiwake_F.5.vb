@@ -313,7 +313,7 @@ Partial Public Class Utiwake_F
                 Label14.Left += e.OldValue - e.NewValue
                 Label15.Left += e.OldValue - e.NewValue
                 ' ScroolVal is shared by both grids and keeps the last offset from whichever grid
-                ' scrolled. L_Sync subtracts it.
+                ' scrolled.
                 ScroolVal = e.NewValue
             End If
         End With
@@ -388,9 +388,9 @@ Partial Public Class Utiwake_F
         Dim st As Integer
 
         ' Left edge of the cost header group in client pixels: a fixed 22, plus the four leading
-        ' columns, minus the horizontal scroll. With widths 60, 80, 120, 100 and ScroolVal 40, st
-        ' is 22 + 360 - 40 = 342. A hidden 規格 takes another 100 off below.
-        st = 22 + dgv.Columns("材料番号").Width + dgv.Columns("分類名").Width + dgv.Columns("材料名").Width + dgv.Columns("規格").Width - ScroolVal
+        ' columns, minus this grid's horizontal scroll. With widths 60, 80, 120, 100 and a scroll
+        ' offset of 40, st is 22 + 360 - 40 = 342. A hidden 規格 takes another 100 off below.
+        st = 22 + dgv.Columns("材料番号").Width + dgv.Columns("分類名").Width + dgv.Columns("材料名").Width + dgv.Columns("規格").Width - dgv.HorizontalScrollingOffset
 
         If dgv Is DataGridView1 Then
             '材料
