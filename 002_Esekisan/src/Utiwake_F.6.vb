@@ -255,7 +255,7 @@ Partial Public Class Utiwake_F
         For Each Dr As DataRow In TanniTbl.Rows
             KeiInCb25.Items.Add(Dr.Item("単位"))
         Next
-        ZaiInCb15.SelectedIndex = 0
+        KeiInCb25.SelectedIndex = 0
 
         For Each Dr As DataRow In BikouTbl.Rows
             KeiInCb28.Items.Add(Dr.Item("備考"))
@@ -306,10 +306,10 @@ Partial Public Class Utiwake_F
         Dim v As DataGridView = DataGridView1
         Try
 
-            ' With CheckBox4 off, a quantity or unit price is rejected unless the quantity is
+            ' With CheckBox4 off, a work amount or unit price is rejected unless the quantity is
             ' numeric, because 提出数量 and the totals derive from 原価数量.
             If CheckBox4.Checked = False AndAlso
-                (ZaiInTxt14.Text <> Nothing Or ZaiInTxt16.Text <> Nothing) AndAlso
+                (ZaiInTxt17.Text <> Nothing Or ZaiInTxt16.Text <> Nothing) AndAlso
                 (ZaiInTxt14.Text = Nothing Or Not IsNumeric(ZaiInTxt14.Text)) Then
                 MsgBox("単価あるいは工量が指定されています" & vbNewLine & "数量を指定してください")
                 ZaiInTxt14.Focus()
@@ -431,6 +431,7 @@ Partial Public Class Utiwake_F
             ZaiBSce.Position = previousPosition
 
         Catch ex As Exception
+            ZaiNewset = False
             ErrMsg(ex.Message, ex.StackTrace, ex.TargetSite.ToString)
         End Try
     End Function
