@@ -195,6 +195,7 @@ Partial Public Class Utiwake_F
                     ' rows above.
                     If rowM("分類コード") <> BunCode Then
                         If IsDBNull(rowM("マスタ表示名")) = True Then
+                            rowM("マスタ表示名") = NullStr
                             rowM("材料名") = NullStr
                             MsgBox(rowM("分類コード") & "は材料名がありません" & Chr(13) & Chr(10) & _
                                     "この材料名は(" & NullStr & ")で表示されます")
@@ -548,6 +549,7 @@ Partial Public Class Utiwake_F
                 .Columns(4).Width = Cwidth
                 .Columns(5).Width = Cwidth
                 .DefaultCellStyle.BackColor = Color.LightCyan
+                If Ccnt = 6 Then .Columns(6).Width = Cwidth
             End If
         End With
 L0:
