@@ -52,18 +52,18 @@ Partial Public Class Zaimas_f
                     ' a row that repeats the previous name (for example the same name under a
                     ' different code) gets no node of its own.
                     If Bun <> dr("分類名") Then
+                        Bun2 = NullStr
                         For Each dr1 As DataRowView In ZaiView                       ' マスタ表示名で検索
                             ' 中項目(マスタ表示名)
                             Dim b As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode()
 
-                            ' The grouped code is converted to narrow width before the comparison,
+                            ' Both codes are converted to narrow width before the comparison,
                             ' so a full-width code in the distinct table still matches the master
                             ' rows.
-                            If dr1("分類コード") = StrConv(dr("分類コード"), vbNarrow) Then
+                            If StrConv(dr1("分類コード"), vbNarrow) = StrConv(dr("分類コード"), vbNarrow) Then
                                 ' Bun2 suppresses only repeats that come one after another, so the
-                                ' view's row order decides the children. It is also never reset
-                                ' between categories, so a category whose first display name
-                                ' equals the last one of the previous category loses that child.
+                                ' view's row order decides the children. It is reset at the start
+                                ' of each category.
                                 If Bun2 <> dr1("マスタ表示名") Then
                                     b.Text = dr1("マスタ表示名")
                                     ' AfterSelect builds its filter from the child's Name (code)
@@ -143,6 +143,7 @@ Partial Public Class Zaimas_f
                     ' Rows with a null 分類名 are skipped entirely and do not update Bun.
                     If IsDBNull(dr("分類名")) = False Then
                         If Bun <> dr("分類名") Then
+                            Bun2 = NullStr
                             For Each dr1 As DataRowView In ZaiInputView                       ' 材料名で検索
                                 ' 中項目(材料名)
                                 Dim b As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode()
@@ -347,9 +348,9 @@ Partial Public Class Zaimas_f
                 ToolStripStatusLabel2.Text = "分類コード LIKE '" & TreeView1.SelectedNode.Name & "' AND マスタ表示名 LIKE '" & TreeView1.SelectedNode.Text & "'"
                 Label12.Text = TreeView1.SelectedNode.Tag.ToString
                 ' Single quotes are doubled so names containing an apostrophe don't break the
-                ' filter expression. Because LIKE is used, a * or % inside a name acts as a
-                ' wildcard.
-                ZaiView.RowFilter = "分類コード LIKE '" & TreeView1.SelectedNode.Name.Replace("'", "''") & "' AND マスタ表示名 LIKE '" & TreeView1.SelectedNode.Text.Replace("'", "''") & "'"
+                ' filter expression. Because LIKE is used for the code, a * or % inside it acts
+                ' as a wildcard. The display name is matched exactly.
+                ZaiView.RowFilter = "分類コード LIKE '" & TreeView1.SelectedNode.Name.Replace("'", "''") & "' AND マスタ表示名 = '" & TreeView1.SelectedNode.Text.Replace("'", "''") & "'"
             End If
         End If
     End Sub

@@ -337,10 +337,10 @@ Partial Public Class Zaimas_f
         ' typed.
         If KenSetFlg = True Then
             ToolStripStatusLabel2.Text = "見積件名 LIKE '" & ComboBox5.Text & "' AND 分類コード LIKE '" & TreeView2.SelectedNode.Name & "' AND 材料名 LIKE '" & TreeView2.SelectedNode.Text & "'"
-            sekisan.ZaiInputView.RowFilter = " 見積件名 LIKE '" & ComboBox5.Text.Replace("'", "''") & "' AND 分類コード LIKE '" & TreeView2.SelectedNode.Name.Replace("'", "''") & "' AND 材料名 LIKE '" & TreeView2.SelectedNode.Text.Replace("'", "''") & "'"
+            sekisan.ZaiInputView.RowFilter = " 見積件名 LIKE '" & ComboBox5.Text.Replace("'", "''") & "' AND 分類コード LIKE '" & TreeView2.SelectedNode.Name.Replace("'", "''") & "' AND 材料名 = '" & TreeView2.SelectedNode.Text.Replace("'", "''") & "'"
         Else
             ToolStripStatusLabel2.Text = " 分類コード LIKE '" & TreeView2.SelectedNode.Name & "' AND 材料名 LIKE '" & TreeView2.SelectedNode.Text & "'"
-            sekisan.ZaiInputView.RowFilter = " 分類コード LIKE '" & TreeView2.SelectedNode.Name.Replace("'", "''") & "' AND 材料名 LIKE '" & TreeView2.SelectedNode.Text.Replace("'", "''") & "'"
+            sekisan.ZaiInputView.RowFilter = " 分類コード LIKE '" & TreeView2.SelectedNode.Name.Replace("'", "''") & "' AND 材料名 = '" & TreeView2.SelectedNode.Text.Replace("'", "''") & "'"
         End If
         Label18.Text = TreeView2.SelectedNode.Tag.ToString
     End Sub
