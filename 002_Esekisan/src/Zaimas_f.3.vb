@@ -248,7 +248,8 @@ Partial Public Class Zaimas_f
                 ' Only edits to the two rate columns rewrite the submitted values. Edits to any
                 ' other column still fall through to ZaiSumCalc below.
                 If .Columns(colno).Name = "数量掛率" Or .Columns(colno).Name = "単価掛率" Then
-                    Dim tan, Suu, Suut, sut As Integer
+                    Dim tan, sut As Integer
+                    Dim Suu, Suut As Single
                     Dim Suuk, Tank, Kou As Single
                     ' A DBNull cell leaves the local at its default of 0. The checks below then
                     ' skip the rewrite.
@@ -364,7 +365,7 @@ Partial Public Class Zaimas_f
                 ' order of the bound source. DisplayIndex changes do not affect them, but
                 ' reordering the source columns does.
                 ZaiInCb12.Text = IIf(IsDBNull(.CurrentRow.Cells(2).Value) = True, "", .CurrentRow.Cells(2).Value)
-                ZaiInCb13.Text = IIf(IsDBNull(.CurrentRow.Cells(3).Value) = True Or .CurrentRow.Cells(3).Value = NullStr, "", .CurrentRow.Cells(3).Value)      '規格
+                ZaiInCb13.Text = IIf(IsDBNull(.CurrentRow.Cells(3).Value) = True OrElse .CurrentRow.Cells(3).Value = NullStr, "", .CurrentRow.Cells(3).Value)      '規格
                 ZaiInCb15.Text = IIf(IsDBNull(.CurrentRow.Cells(4).Value) = True, "", .CurrentRow.Cells(4).Value)      '単位
                 Dim chb As CheckBox
                 ' Every control in Panel1 must be a CheckBox, or the typed For Each fails on the
