@@ -189,6 +189,7 @@ Partial Public Class Zaimas_f
             Label10.Visible = False
             Label10.Update()
         Catch ex As Exception
+            ZaiNewset1 = False
             Call sekisan.ErrMsg(ex.Message, ex.StackTrace, ex.TargetSite.ToString())
         End Try
     End Function
@@ -354,7 +355,7 @@ Partial Public Class Zaimas_f
 
         ' F12 on the button adds a line the same way a click does.
         If e.KeyCode = Keys.F12 Then
-            Call ZaiNewset1()
+            If Not ZaiNewset1() Then Exit Sub
             ZaiInTxt14.Text = vbNullString
             If CheckBox5.Checked() = True Then ZaiInCb18.Text = vbNullString
             Label10.Visible = True

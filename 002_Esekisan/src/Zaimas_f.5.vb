@@ -42,7 +42,7 @@ Partial Public Class Zaimas_f
         ' The entry is committed on Leave, not on KeyDown. It happens only when the Enter option
         ' is checked and the last key pressed in this box was Enter.
         If CheckBox8.Checked = True And KeyEnterFlg = True Then
-            ZaiNewset1()
+            If Not ZaiNewset1() Then Exit Sub
             ZaiInTxt14.Text = Nothing
             If CheckBox5.Checked = True Then ZaiInCb18.Text = Nothing
         End If
