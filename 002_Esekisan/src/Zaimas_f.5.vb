@@ -143,7 +143,9 @@ Partial Public Class Zaimas_f
                 .Start()
             End With
         Catch ex As System.ComponentModel.Win32Exception
+            MsgBox("マスタファイルを開けません" & vbCrLf & ex.Message)
         Catch e2 As Exception
+            sekisan.ErrMsg(e2.Message, e2.StackTrace, e2.TargetSite.ToString)
         End Try
     End Sub
 
@@ -417,7 +419,7 @@ Partial Public Class Zaimas_f
                 ' value becomes an empty string.
                 ComboBox1.Text = CStr(IIf(IsDBNull(.CurrentRow.Cells(5).Value), "", .CurrentRow.Cells(5).Value))
                 ' The value of column 6 is dropped when column 5 equals NullStr.
-                ComboBox2.Text = CStr(IIf((IsDBNull(.CurrentRow.Cells(6).Value) Or .CurrentRow.Cells(5).Value = NullStr), "", .CurrentRow.Cells(6).Value))
+                ComboBox2.Text = CStr(IIf((IsDBNull(.CurrentRow.Cells(6).Value) Or Convert.ToString(.CurrentRow.Cells(5).Value) = NullStr), "", .CurrentRow.Cells(6).Value))
                 ComboBox3.Text = CStr(IIf(IsDBNull(.CurrentRow.Cells(8).Value), "", .CurrentRow.Cells(8).Value))
                 TextBox2.Text = CStr(IIf(IsDBNull(.CurrentRow.Cells(9).Value), "", .CurrentRow.Cells(9).Value))
                 TextBox3.Text = CStr(IIf(IsDBNull(.CurrentRow.Cells(10).Value), "", .CurrentRow.Cells(10).Value))
