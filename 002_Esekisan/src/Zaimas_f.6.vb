@@ -82,9 +82,9 @@ Partial Public Class Zaimas_f
             p.Start()
         Catch Win32Ex As System.ComponentModel.Win32Exception
             ' Excelファイルに関連付けされているアプリケーションが無い場合
-
+            MsgBox("マスタファイルを開けません" & vbCrLf & "ファイル名： " & Fname & vbCrLf & Win32Ex.Message)
         Catch ex As Exception
-
+            ErrMsg(ex.Message, ex.StackTrace, ex.TargetSite.ToString())
         End Try
     End Sub
     Private Sub マスタファイルリロードToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles マスタファイルリロードToolStripMenuItem.Click
