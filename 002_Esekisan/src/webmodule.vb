@@ -116,7 +116,7 @@ Module webmodule
                 Exit Sub
             End If
             '' //===Excelファイルに接続する
-            MyConn = New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & VerLocalPath & "; Extended Properties=" & Chr(34) & "Excel 8.0;HDR=YES;" & Chr(34))
+            MyConn = New OleDb.OleDbConnection("Provider=Microsoft.ACE.OLEDB.12.0;Data Source=" & UserLocalPath & UserFileName & "; Extended Properties=" & Chr(34) & "Excel 8.0;HDR=YES;" & Chr(34))
 
             '///////////////////////////////////////////////////////////////////
             ' //===検索範囲を指定
@@ -135,6 +135,7 @@ Module webmodule
                     row.Delete()
                 End If
             Next
+            MyTable.AcceptChanges()
 
             If Not 1 = MyTable.Rows.Count Then
                 Console.WriteLine("verテーブルが1行ではない")
@@ -161,7 +162,7 @@ Module webmodule
                     MessageBox.Show("バージョンアップは見積書作成を終了してから実行してください")
                 End If
             Else
-                If AllSumCalcFlg Then
+                If flg Then
                     MessageBox.Show("最新バージョンです")
                 End If
             End If
@@ -492,6 +493,8 @@ Module webmodule
             Console.WriteLine("Function UpLoadfileでエラー発生   " & ex.Message & ex.StackTrace & "Upload")
             My.Application.Log.WriteEntry(DateTime.Now.ToString & " : Error occurred(Function UpLoadfile)   " & ex.Message & ex.StackTrace & "Upload")
             UpLoadfile = False
+        Finally
+            If FrmStream IsNot Nothing Then FrmStream.Close()
         End Try
     End Function
 
