@@ -612,7 +612,6 @@ L1:
         ' and each leaf gets the sum of its materials.
         Dim sekkei As Boolean = True
         Dim ZaiRow As Object
-        Dim koumokuMei() As String
         Dim dn1 As String
         Dim hdn1 As String
         Dim Zongaisyc As Boolean
@@ -626,7 +625,6 @@ L1:
         Dim Sntotal As Integer
         Dim Yotal As Integer
         Dim flg2 As Boolean
-        Dim text2 As String
         Dim Wrow2 As DataRow
         Try
             hdn1 = ""
@@ -1021,7 +1019,6 @@ L1:
         Dim GenB As Integer
         Dim TeiE As Integer
         Dim GenE As Integer
-        Dim Ztotals As Integer
         Dim Zyusyset As Integer
         Dim Gsyuset As Integer
         Dim Wrow As DataRowView
@@ -1198,7 +1195,6 @@ L1:
         ' and kei 20 give noku 5 Mod 19 = 5 and return 5. RowCnt must be at least 2, or the Mod
         ' divides by zero.
         Dim zanpaku As Integer
-        Dim keikisokei As Integer
         Dim noku As Integer
         DmyRowPut = 0
         '
@@ -1222,8 +1218,6 @@ L1:
     End Function
     Private Sub Excelopen(ByVal Excelfilename As String)
 
-        Dim linecnt As Integer
-        Dim stddbl As Double
         If Excelfilename = "" Then
             MsgBox("エクセルファイルが指定されていません")
             Exit Sub

@@ -440,8 +440,6 @@ Partial Public Class Utiwake_F
             Try
                 Dim Ksu As Integer
                 Dim Row As DataGridViewRow
-                Dim ZaiGen, ZaiTei As Integer
-                Dim KouSum As Single
                 ' Ksu first holds the selected row count. It is reused below as the row counter
                 ' for the Bcode search.
                 Ksu = .SelectedRows.Count
