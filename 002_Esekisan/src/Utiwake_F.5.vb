@@ -312,9 +312,6 @@ Partial Public Class Utiwake_F
                 Label13.Left += e.OldValue - e.NewValue
                 Label14.Left += e.OldValue - e.NewValue
                 Label15.Left += e.OldValue - e.NewValue
-                ' ScroolVal is shared by both grids and keeps the last offset from whichever grid
-                ' scrolled.
-                ScroolVal = e.NewValue
             End If
         End With
     End Sub
@@ -330,7 +327,6 @@ Partial Public Class Utiwake_F
                 Label22.Left += e.OldValue - e.NewValue
                 Label23.Left += e.OldValue - e.NewValue
                 Label24.Left += e.OldValue - e.NewValue
-                ScroolVal = e.NewValue
             End If
         End With
     End Sub

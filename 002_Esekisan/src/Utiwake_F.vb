@@ -150,7 +150,6 @@ Partial Public Class Utiwake_F
 
     Dim FirstFlg As Boolean
 
-    Dim ScroolVal As Integer '経費スクロールバーの幅を保存用
     Dim ScreenWidth As Boolean
     Dim ZaiCalcFlg As Boolean '材料計算　動作フラグ
 
