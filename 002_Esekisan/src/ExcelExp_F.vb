@@ -116,7 +116,7 @@ Public Class ExcelExp_F
         Dim ZaiAtai(,) As Object
         Dim sheetflg As Boolean
 
-        Dim Istuiblotime As Integer = 50
+        Dim Waittime As Integer = 50
         Dim K As Integer
         Dim i As Integer
         Dim ict As Single
@@ -127,7 +127,7 @@ Public Class ExcelExp_F
         '書き込みファイルとして開く
         Me.Lb1.Text = xlFilePath + " を開きます"
         Me.Lb1.Update()
-        Threading.Thread.Sleep(Istuiblotime)
+        Threading.Thread.Sleep(Waittime)
         Me.Pb1.Value = 5
         ExpErrFlg = False
 
@@ -149,7 +149,7 @@ Public Class ExcelExp_F
 
         Me.Lb1.Text = "シート名を確認します"
         Me.Lb1.Update()
-        Threading.Thread.Sleep(Istuiblotime)
+        Threading.Thread.Sleep(Waittime)
         Me.Pb1.Value = 10
 
         '目的のエクセルシート取得
@@ -171,12 +171,12 @@ Public Class ExcelExp_F
         If sheetflg = True Then
             Me.Lb1.Text = "シート名: " + xldsheetName + " はクリアしました"
             Me.Lb1.Update()
-            Threading.Thread.Sleep(Istuiblotime)
+            Threading.Thread.Sleep(Waittime)
             Me.Pb1.Value = 15
         Else
             Me.Lb1.Text = "シート名: " + xldsheetName + " を新しく作成します"
             Me.Lb1.Update()
-            Threading.Thread.Sleep(Istuiblotime)
+            Threading.Thread.Sleep(Waittime)
             Me.Pb1.Value = 15
             ' If no sheet has this name, the template's first sheet is renamed and receives the
             ' data, and a new sheet is added after it.
@@ -190,13 +190,13 @@ Public Class ExcelExp_F
 
         Me.Lb1.Text = "エクスポートするデータは " & (KoumokuListRowCnt + ZaiCnt) & " 件あります"
         Me.Lb1.Update()
-        Threading.Thread.Sleep(Istuiblotime)
+        Threading.Thread.Sleep(Waittime)
         Me.Pb1.Value = 25
 
         '件名情報行設定
         Me.Lb1.Text = "件名情報をエクスポートします "
         Me.Lb1.Update()
-        Threading.Thread.Sleep(Istuiblotime)
+        Threading.Thread.Sleep(Waittime)
         Me.Pb1.Value = 30
         ' The array must be 9 rows by 2 columns so that A1:B9 gets one cell per element.
         ZaiAtai = New Object(8, 1) {}
@@ -220,7 +220,7 @@ Public Class ExcelExp_F
         '総合計設定
         Me.Lb1.Text = "総合計をエクスポートします "
         Me.Lb1.Update()
-        Threading.Thread.Sleep(Istuiblotime)
+        Threading.Thread.Sleep(Waittime)
         Me.Pb1.Value = 35
         ' 2 by 2 for A15:B16: the label goes in column A and the tax-inclusive total in column B.
         ZaiAtai = New Object(1, 1) {}
@@ -239,7 +239,7 @@ Public Class ExcelExp_F
         '工事項目データを書き込む
         Me.Lb1.Text = "工事項目をエクスポートします"
         Me.Lb1.Update()
-        Threading.Thread.Sleep(Istuiblotime)
+        Threading.Thread.Sleep(Waittime)
         Me.Pb1.Value = 40
 
         ZaiAtai = New Object(0, 0) {}
@@ -281,7 +281,7 @@ Public Class ExcelExp_F
 
             Me.Lb1.Text = "工事項目 " + K.ToString + " 件目を出力中"
             Me.Lb1.Update()
-            Threading.Thread.Sleep(Istuiblotime)
+            Threading.Thread.Sleep(Waittime)
             ' This runs only inside the loop, so the count is at least 1 here. The 10 points from
             ' 40 to 50 are spread over the items: 4 items add 2.5 each. Pb1.Value takes the sum
             ' rounded to Integer.
@@ -297,7 +297,7 @@ Public Class ExcelExp_F
         '材料データの書き込み
         Me.Lb1.Text = "材料データを出力します・・・"
         Me.Lb1.Update()
-        Threading.Thread.Sleep(Istuiblotime)
+        Threading.Thread.Sleep(Waittime)
         Me.Pb1.Value = 50
 
         Dim ZaiAtais(,) As Object
@@ -375,7 +375,7 @@ Public Class ExcelExp_F
             K = K + 1
             Me.Lb1.Text = "材料データ " + K.ToString + " 件目を出力中"
             Me.Lb1.Update()
-            Threading.Thread.Sleep(Istuiblotime)
+            Threading.Thread.Sleep(Waittime)
             ' The same scheme spreads materials across 50 to 90: 8 rows add 5 each.
             ict = ict + 40 / ZaiCnt
             Me.Pb1.Value = 50 + ict
@@ -391,7 +391,7 @@ Public Class ExcelExp_F
         Me.Lb1.Text = "材料データを出力完了"
         Me.Lb1.Update()
         Me.Pb1.Value = 100
-        Threading.Thread.Sleep(Istuiblotime * 20)
+        Threading.Thread.Sleep(Waittime * 20)
         Me.Pb1.Value = 0
         ' Alerts are off so that saving over the file just opened does not stop on Excel's
         ' overwrite prompt.
@@ -469,7 +469,7 @@ L1:
                "処理を中止します" + vbCrLf + Err.Description)
         Me.Lb1.Text = ""
         Me.Lb1.Update()
-        Threading.Thread.Sleep(Istuiblotime)
+        Threading.Thread.Sleep(Waittime)
         Me.Pb1.Value = 0
         Resume L0
     End Sub
