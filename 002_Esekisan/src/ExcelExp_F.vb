@@ -516,8 +516,8 @@ L1:
         End If
 
         Try
-            ' Only the template's folder is checked. If the file itself is gone, File.Copy below
-            ' throws and the Catch reports it.
+            ' MyPathfromPath gives "" for a file that no longer exists, so a template gone since it
+            ' was chosen is reported as not chosen.
             If Tmpath = Nothing Or File.PathExist(File.MyPathfromPath(Tmpath)) = False Then
                 MsgBox("テンプレートファイルが指定されていません" + vbCrLf + " 先にテンプレートファイルを指定してください")
                 Exit Sub
