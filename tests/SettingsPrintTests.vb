@@ -142,10 +142,11 @@ Public Class SettingsPrintTests
 
     ''' <summary>
     ''' 分類マスタ tab: clearing the selected category's name turns 更新 and 削除 off, so a category
-    ''' can't be renamed to nothing; typing a name over the selected one leaves 更新 on.
+    ''' can't be renamed to nothing; typing a name over the selected one leaves 更新 on. A name with
+    ''' no code leaves 追加 off; with a new code it turns 追加 on.
     ''' </summary>
     <Fact>
-    Public Sub ClearedCategoryNameCannotBeSaved()
+    Public Sub ClearedCategoryCodeOrNameCannotBeSaved()
         UiThread.Run(Sub()
                          Start("category", "")
                          Dim main As Main_F = StartMain()
@@ -159,9 +160,16 @@ Public Class SettingsPrintTests
                                             buttons.AddRange({f.Button3.Enabled, f.Button5.Enabled})
                                             f.TextBox12.Text = ""
                                             buttons.AddRange({f.Button3.Enabled, f.Button5.Enabled})
+                                            f.TextBox11.Text = ""
+                                            f.TextBox12.Text = "電線管類"
+                                            Raise(f.TextBox12, "OnValidating", New System.ComponentModel.CancelEventArgs())
+                                            buttons.Add(f.Button4.Enabled)
+                                            f.TextBox11.Text = "011"
+                                            Raise(f.TextBox12, "OnValidating", New System.ComponentModel.CancelEventArgs())
+                                            buttons.Add(f.Button4.Enabled)
                                         End Sub)
                              main.ToolStripButton7.PerformClick()
-                             Assert.Equal({True, True, False, False}, buttons)
+                             Assert.Equal({True, True, False, False, False, True}, buttons)
                          Finally
                              CloseMain(main)
                          End Try

@@ -259,13 +259,14 @@ Public Class Setting_F
     End Sub
 
     ''' <summary>
-    ''' Add is enabled only when a name is entered and the three digits match no existing row. A new
-    ''' code also disables update and delete, because the selected row no longer matches the text.
+    ''' Add is enabled only when a code and a name are entered and the three digits match no
+    ''' existing row. A new code also disables update and delete, because the selected row no longer
+    ''' matches the text.
     ''' </summary>
     Private Sub NewChk()
         Dim CkFlg As Boolean = True                                           '今までのコードと重複しない時にtrueを返す
         Dim chkcd As Boolean = False
-        If TextBox12.Text = Nothing Then
+        If TextBox12.Text = Nothing Or TextBox11.Text = Nothing Then
             Button4.Enabled = False
         Else
             '分類コードが重複しないこと
