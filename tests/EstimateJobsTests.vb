@@ -332,7 +332,8 @@ Public Class EstimateJobsTests
 
     ''' <summary>
     ''' The selected estimate exported to a new file opens from it with its work items and lines,
-    ''' and imported back through SekiImp_F under a new code (its 提出先 left empty) it joins the first file with them. An
+    ''' and imported back through SekiImp_F under a new code (its 提出先 left empty) it joins the first file with them; an
+    ''' import cancelled before leaves the dialog's category grid as it was. An
     ''' export to a place where no file can be made leaves the open file as it was.
     ''' </summary>
     <Fact>
@@ -363,7 +364,15 @@ Public Class EstimateJobsTests
                              ChooseFile(estimateFile)
                              main.ToolStripButton1.PerformClick()
                              Exec(exported, "UPDATE 見積マスタ SET 提出先 = NULL")
+                             Dim gridShapes As New List(Of String)
+                             OnForm(Of SekiImp_F)(Sub(imp) Later(imp, Sub()
+                                                                          gridShapes.Add(imp.DataGridView2.ColumnCount & "," & imp.DataGridView2.RowCount)
+                                                                          imp.Cancel_Button.PerformClick()
+                                                                      End Sub))
+                             main.見積ファイルよりインポートToolStripMenuItem.PerformClick()
+                             Pump()
                              OnForm(Of SekiImp_F)(Sub(imp)
+                                                      gridShapes.Add(imp.DataGridView2.ColumnCount & "," & imp.DataGridView2.RowCount)
                                                       ChooseFile(exported)
                                                       OnForm(Of NewKenmei)(Sub(k)
                                                                                k.TextBox1.Text = "X2"
@@ -378,6 +387,7 @@ Public Class EstimateJobsTests
                              main.見積ファイルよりインポートToolStripMenuItem.PerformClick()
 
                              Assert.Contains("1件インポートしました", Messages)
+                             Assert.Equal(gridShapes(0), gridShapes(1))
                              Assert.Equal("X1,X2", Codes(main))
                              Assert.Equal(2, Count(estimateFile, "工事項目マスタ", "X2"))
                              Assert.Equal(2, Count(estimateFile, "材料集計表", "X2"))

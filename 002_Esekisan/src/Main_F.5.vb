@@ -40,7 +40,9 @@ Partial Public Class Main_F
 
 
             ' SekiImp_F.DataGridView2 gets its two classification columns and one row per
-            ' BunAllTbl row before the dialog opens.
+            ' BunAllTbl row before the dialog opens. A dialog kept from a cancelled import still
+            ' holds the earlier ones, so they are cleared first.
+            .Columns.Clear()
             .Columns.Add("分類コード", "分類コード")
             .Columns.Add("分類名", "分類名")
 
