@@ -307,21 +307,30 @@ Public Class EstimateJobsTests
 
     ''' <summary>
     ''' A file of version 1.9 is upgraded through both steps with its work items kept (TblUpdate1
-    ''' rebuilds 工事項目マスタ from the renamed old table).
+    ''' rebuilds 工事項目マスタ from the renamed old table). When the second step fails (a rate left
+    ''' empty), the file keeps 2.1, so it isn't taken as upgraded.
     ''' </summary>
     <Fact>
     Public Sub Version19FileKeepsItsWorkItemsWhenUpgraded()
         UiThread.Run(Sub()
                          Reset()
-                         Dim older As String = NewEstimateFile("v19")
-                         AddEstimate(older, "K1", "2019-04-01", 0)
-                         Exec(older, "DELETE FROM 計算基準 WHERE 見積コード <> '*********'",
-                              "ALTER TABLE 計算基準 DROP COLUMN 見積コード",
-                              "ALTER TABLE 経費マスタ DROP COLUMN 原価使用",
-                              "ALTER TABLE 工事項目マスタ DROP COLUMN 更新原価単価",
-                              "ALTER TABLE 工事項目マスタ DROP COLUMN 更新提出単価",
-                              "UPDATE Ver SET Ver = '1.9'")
+                         Dim version19 As Func(Of String, String) = Function(name)
+                                                                        Dim made As String = NewEstimateFile(name)
+                                                                        AddEstimate(made, "K1", "2019-04-01", 0)
+                                                                        Exec(made, "DELETE FROM 計算基準 WHERE 見積コード <> '*********'",
+                                                                             "ALTER TABLE 計算基準 DROP COLUMN 見積コード",
+                                                                             "ALTER TABLE 経費マスタ DROP COLUMN 原価使用",
+                                                                             "ALTER TABLE 工事項目マスタ DROP COLUMN 更新原価単価",
+                                                                             "ALTER TABLE 工事項目マスタ DROP COLUMN 更新提出単価",
+                                                                             "UPDATE Ver SET Ver = '1.9'")
+                                                                        Return made
+                                                                    End Function
+                         Dim broken As String = version19("v19rate")
+                         Exec(broken, "UPDATE 計算基準 SET 原価労務単価 = NULL")
+                         Assert.False(File.VerChk(broken))
+                         Assert.Equal("2.1", Query(broken, "SELECT Ver FROM Ver").Rows(0)(0))
 
+                         Dim older As String = version19("v19")
                          Assert.True(File.VerChk(older), String.Join(" | ", Messages))
                          Assert.Equal("2.2", Query(older, "SELECT Ver FROM Ver").Rows(0)(0))
                          Assert.Equal("幹線,動力", String.Join(",", Query(older, "SELECT 工事項目 FROM 工事項目マスタ WHERE 見積コード = 'K1' ORDER BY 工事項目コード").Rows.Cast(Of DataRow)().Select(Function(r) r(0))))

@@ -5,7 +5,7 @@ Module File
     Public LimitDate As Date
     ''' <summary>
     ''' This must equal the Ver stored in a file for VerChk to accept it. FileNew writes it into
-    ''' every new file, and the upgrades write it into Ver.
+    ''' every new file, and the last upgrade step (TblUpdate2) writes it into Ver.
     ''' </summary>
     Public Const DataVer As String = "2.2"
     ''' <summary>
@@ -1485,10 +1485,10 @@ Module File
             '===========================================================================================================================================
             da_ver.Fill(ds, "NewTmp")
             Dim dt_ver As DataTable = ds.Tables("NewTmp")
-            ' Every Ver row is rewritten, not only the first one. When VerChk calls this method,
-            ' TblUpdate2 rewrites the row again afterwards.
+            ' Every Ver row is rewritten, not only the first one. This step ends at 2.1; TblUpdate2
+            ' writes DataVer only when its own step succeeds.
             For Each dr In dt_ver.Rows
-                dr("Ver") = DataVer.ToString
+                dr("Ver") = "2.1"
 
                 dr.EndEdit()
             Next
