@@ -49,7 +49,12 @@ Partial Public Class Main_F
                     Exit Sub
                 End If
 
-                ExpFile(NewFilePath)
+                ' A failed export has shown its error: the partly written file is removed, and neither
+                ' the saved message nor the folder follows.
+                If ExpFile(NewFilePath) = False Then
+                    If FileExist(SaveFileDialog1.FileName) = True Then System.IO.File.Delete(SaveFileDialog1.FileName)
+                    Exit Sub
+                End If
                 MsgBox("見積コード : " & SekisanCode & vbCrLf & "見積件名 ： " & SekisanName & vbCrLf & "保存しました")
                 ' The folder of the chosen file is stored so the next export opens there.
                 WriteINI("Main", "SekisanExpPath", MyPathfromPath(SaveFileDialog1.FileName))
@@ -62,10 +67,10 @@ Partial Public Class Main_F
 
     ''' <summary>
     ''' Copies the rows of the current SekisanCode from the in-memory tables into the tables of the
-    ''' file at ExpFileName, which must already exist. Errors are shown through ErrMsg and not
-    ''' passed on, so the caller goes on to its saved message.
+    ''' file at ExpFileName, which must already exist. An error is shown through ErrMsg and False
+    ''' is returned, so the caller reports no save.
     ''' </summary>
-    Private Sub ExpFile(ByVal ExpFileName As String)
+    Private Function ExpFile(ByVal ExpFileName As String) As Boolean
         Try
             Dim ExportMasterDs As DataSet
             Dim KenMasterDa As OleDb.OleDbDataAdapter
@@ -311,11 +316,12 @@ EndExp:
             KoumokuMasterDa.Dispose()
             KeiKijyunMasterDa.Dispose()
             ExportMasterDs.Dispose()
+            ExpFile = True
 
         Catch ex As Exception
             ErrMsg(ex.Message, ex.StackTrace, ex.TargetSite.ToString())
         End Try
-    End Sub
+    End Function
 
 #End Region
 #Region "材料集計をForProまたは、配分表へ出力"
