@@ -42,19 +42,14 @@ Partial Public Class Main_F
                 ' asked before overwriting.
                 If FileExist(NewFilePath) = True Then System.IO.File.Delete(NewFilePath)
 
-                ' A failed FileNew has reported its error. When Dbcreate fails it points NewFilePath
-                ' back at the open file, so only the chosen file is removed, and nothing is exported.
-                If FileNew() = False Then
+                ' A failed FileNew or export has reported its error. When Dbcreate fails it points
+                ' NewFilePath back at the open file, so only the chosen file is removed; neither the
+                ' saved message nor the folder follows.
+                If FileNew() = False OrElse ExpFile(NewFilePath) = False Then
                     If FileExist(SaveFileDialog1.FileName) = True Then System.IO.File.Delete(SaveFileDialog1.FileName)
                     Exit Sub
                 End If
 
-                ' A failed export has shown its error: the partly written file is removed, and neither
-                ' the saved message nor the folder follows.
-                If ExpFile(NewFilePath) = False Then
-                    If FileExist(SaveFileDialog1.FileName) = True Then System.IO.File.Delete(SaveFileDialog1.FileName)
-                    Exit Sub
-                End If
                 MsgBox("見積コード : " & SekisanCode & vbCrLf & "見積件名 ： " & SekisanName & vbCrLf & "保存しました")
                 ' The folder of the chosen file is stored so the next export opens there.
                 WriteINI("Main", "SekisanExpPath", MyPathfromPath(SaveFileDialog1.FileName))
